@@ -80,13 +80,13 @@ Public Class NetComp
         CheckStatus()
     End Sub
     ''' <summary>
-    ''' Name and IP must be copied into frmPCMonExe before ShowDialog. The dialog is modal, so
+    ''' Name and IP must be copied into frmPCMonitor before ShowDialog. The dialog is modal, so
     ''' anything set after this call would only apply once it closes.
     ''' </summary>
     Sub CheckStatus()
-        frmPCMonExe.txtPCNo.Text = LblMachineName.Text
-        frmPCMonExe.txtClientIP.Text = LblIpAdr.Text
-        frmPCMonExe.ShowDialog()
+        frmPCMonitor.txtPCNo.Text = LblMachineName.Text
+        frmPCMonitor.txtClientIP.Text = LblIpAdr.Text
+        frmPCMonitor.ShowDialog()
     End Sub
     Private Sub LblMachineName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub

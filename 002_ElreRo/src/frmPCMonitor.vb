@@ -58,8 +58,8 @@ Public Class frmPCMonitor
             ' the client only when Flush runs after the dialog closes.
             If rbScrCap.Checked = True Then
                 sw.WriteLine("###SCREENCAPTURE###")
-                frmViewScreen.Text = txtClientIP.Text
-                frmViewScreen.ShowDialog()
+                frmScrCap.Text = txtClientIP.Text
+                frmScrCap.ShowDialog()
             End If
 
             If rbProcess.Checked = True Then

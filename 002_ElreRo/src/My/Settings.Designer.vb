@@ -86,6 +86,15 @@ Namespace My
                 Return CType(Me("DBElreRoConnectionString"),String)
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("20Pack")>  _
+        Public ReadOnly Property Pack() As String
+            Get
+                Return CType(Me("Pack"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 

@@ -1,0 +1,6 @@
+''' <summary>
+''' No control opens this form yet; it stays an empty window.
+''' </summary>
+Public Class frmRepUser
+    Inherits System.Windows.Forms.Form
+End Class
