@@ -78,7 +78,7 @@ Module ModDBConn
     ''' </summary>
     Public Sub ResetData()
         OpenDBConn()
-        ' DBCommand is not created here, so it must already hold a command object.
+        DBCommand = New OleDbCommand
         DBCommand.CommandText = "Delete * From Internet"
         DBCommand.Connection = DBConn
         DBCommand.ExecuteNonQuery()

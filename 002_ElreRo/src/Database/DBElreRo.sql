@@ -1,0 +1,23 @@
+-- Schema and seed rows of ElreRo's database (Database\DBElreRo.mdb beside ElreRo.exe).
+-- Columns stand in the order the forms read them by position: TBUser's UserName at 1, IPAdd's
+-- IPAdd at 2, Internet's AlarmTime at 14. Amounts are kept as the text the forms write.
+
+CREATE TABLE TBUser (ID INTEGER PRIMARY KEY AUTOINCREMENT, UserName TEXT NOT NULL UNIQUE, Pwd TEXT, DelTra INTEGER DEFAULT 0);
+CREATE TABLE TBRate (ID INTEGER PRIMARY KEY AUTOINCREMENT, IntRate INTEGER, MemRate INTEGER);
+CREATE TABLE IPAdd (ID INTEGER PRIMARY KEY AUTOINCREMENT, PCNo TEXT NOT NULL UNIQUE, IPAdd TEXT);
+CREATE TABLE Internet (ID INTEGER PRIMARY KEY AUTOINCREMENT, IntID TEXT, PCNo TEXT, UserID TEXT, ToDate TEXT,
+  StartTime TEXT, EndTime TEXT, Duration TEXT, Charge TEXT, PCNote TEXT, Paid TEXT, Status TEXT,
+  AlarmSet INTEGER DEFAULT 0, Member INTEGER DEFAULT 0, AlarmTime TEXT);
+CREATE TABLE Bill (BillID INTEGER PRIMARY KEY AUTOINCREMENT, BillType TEXT, PayDate TEXT, PayAmt TEXT, LogBy TEXT);
+CREATE TABLE BillType (ID INTEGER PRIMARY KEY AUTOINCREMENT, BillType TEXT);
+CREATE TABLE Collection (ColID INTEGER PRIMARY KEY AUTOINCREMENT, ColDate TEXT, ColAmt TEXT, LogBy TEXT);
+CREATE TABLE FNB (AirID INTEGER PRIMARY KEY AUTOINCREMENT, ToDate TEXT, Air TEXT, Gula TEXT, Lain TEXT, LogBy TEXT);
+CREATE TABLE Others (OID INTEGER PRIMARY KEY AUTOINCREMENT, ToDate TEXT, ServiceName TEXT, Charge TEXT, LogBy TEXT);
+CREATE TABLE Photostat (PHID INTEGER PRIMARY KEY AUTOINCREMENT, ToDate TEXT, CountStart TEXT, CountEnd TEXT, NoCopy TEXT, Amt TEXT, LogBy TEXT);
+CREATE TABLE Printing (PRID INTEGER PRIMARY KEY AUTOINCREMENT, ToDate TEXT, NoCopy TEXT, Charge TEXT, LogBy TEXT);
+
+INSERT INTO TBUser (UserName, Pwd, DelTra) VALUES ('admin', 'admin', 1);
+INSERT INTO TBRate (IntRate, MemRate) VALUES (3, 2);
+INSERT INTO IPAdd (PCNo) VALUES ('PC-01'), ('PC-02'), ('PC-03'), ('PC-04'), ('PC-05'), ('PC-06'), ('PC-07'),
+  ('PC-08'), ('PC-09'), ('PC-10'), ('PC-11'), ('PC-12'), ('PC-13'), ('PC-14'), ('PC-15'), ('PC-16'), ('PC-17'),
+  ('PC-18'), ('PC-19'), ('PC-20');
