@@ -76,6 +76,8 @@ Public Class Dialogs
         Dim until = Date.Now.AddSeconds(10)
         While Not condition() AndAlso Date.Now < until
             Application.DoEvents()
+            ' As the program's own message loop does when idle.
+            Application.RaiseIdle(EventArgs.Empty)
             Threading.Thread.Sleep(20)
         End While
         Return condition()
@@ -83,5 +85,62 @@ Public Class Dialogs
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Tick.Dispose()
+    End Sub
+End Class
+
+''' <summary>
+''' Starts ElreRo's main window as the program does, logging in as the seed user.
+''' </summary>
+Public Module App
+    Public Function Main(Optional ByVal pack As String = "20Pack") As ElreRo.MDIMain
+        Dim frm = ElreRo.My.MyProject.Forms.MDIMain
+        frm.toolPack.Text = pack
+        If Not frm.Visible Then
+            Using answers As New Dialogs
+                answers.On("frmLogIn", Sub(f)
+                                           Dim logIn = DirectCast(f, ElreRo.frmLogIn)
+                                           logIn.cboUserName.Text = "admin"
+                                           logIn.txtPwd.Text = "admin"
+                                           logIn.OK.PerformClick()
+                                       End Sub)
+                frm.Show()
+            End Using
+        End If
+        Assert.True(Dialogs.WaitFor(Function() frm.Enabled))
+        Return frm
+    End Function
+
+    ''' <summary>
+    ''' A control of the form by name, or a component such as a timer.
+    ''' </summary>
+    Public Function Part(ByVal frm As Object, ByVal name As String) As Object
+        Return frm.GetType().GetProperty(name, BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase).GetValue(frm)
+    End Function
+End Module
+
+''' <summary>
+''' Stands for a client PC's agent on this machine: answers one command line with ###OK###.
+''' </summary>
+Public Class Agent
+    Implements IDisposable
+
+    Private ReadOnly Listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 63000)
+    Public ReadOnly Got As Task(Of String)
+
+    Public Sub New()
+        Listener.Start()
+        Got = Task.Run(Function()
+                           Using client = Listener.AcceptTcpClient(), stream = client.GetStream()
+                               Dim line = New StreamReader(stream).ReadLine()
+                               Dim writer As New StreamWriter(stream)
+                               writer.WriteLine("###OK###")
+                               writer.Flush()
+                               Return line
+                           End Using
+                       End Function)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Listener.Stop()
     End Sub
 End Class

@@ -9,6 +9,18 @@ Public Class MDIMain
         toolPack.Text = My.Settings.Pack
         StatusDate.Text = Today.ToShortDateString
         StatusTime.Text = TimeOfDay.ToLongTimeString
+        AddHandler Application.Idle, AddressOf Application_Idle
+    End Sub
+
+    ''' <summary>
+    ''' Under Mono a dialog that disposes itself, as most forms here do to close, leaves the windows
+    ''' it disabled as they were; once idle, those that no open dialog holds are enabled again.
+    ''' </summary>
+    Private Sub Application_Idle(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+        For Each f As Form In Application.OpenForms
+            If Not f.Enabled AndAlso (Dialog Is Nothing OrElse f Is Dialog) Then f.Enabled = True
+        Next
     End Sub
 
     Private Sub MDIMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
