@@ -45,6 +45,7 @@ Public Class Dialogs
     Public Answer As DialogResult = DialogResult.Yes
     Private ReadOnly Handlers As New Dictionary(Of String, Action(Of Form))
     Private ReadOnly Handled As New HashSet(Of Form)
+    Private Failure As Exception
     Private WithEvents Tick As New Timer With {.Interval = 50, .Enabled = True}
 
     Public Sub [On](ByVal formName As String, ByVal handler As Action(Of Form))
@@ -64,7 +65,15 @@ Public Class Dialogs
             ElseIf Handlers.ContainsKey(f.Name) AndAlso Handled.Add(f) Then
                 ' Run outside this tick, so the timer still answers what the handler opens.
                 Dim handler = Handlers(f.Name)
-                f.BeginInvoke(Sub() handler(f))
+                f.BeginInvoke(Sub()
+                                  Try
+                                      handler(f)
+                                  Catch ex As Exception
+                                      ' Closed, so the test goes on and reports it.
+                                      Failure = If(Failure, ex)
+                                      f.Close()
+                                  End Try
+                              End Sub)
             End If
         Next
     End Sub
@@ -85,6 +94,7 @@ Public Class Dialogs
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Tick.Dispose()
+        If Failure IsNot Nothing Then Throw New Exception("A dialog's handler failed.", Failure)
     End Sub
 End Class
 
@@ -113,6 +123,10 @@ Public Module App
     ''' <summary>
     ''' A control of the form by name, or a component such as a timer.
     ''' </summary>
+    Public Sub Click(ByVal control As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+    End Sub
+
     Public Function Part(ByVal frm As Object, ByVal name As String) As Object
         Return frm.GetType().GetProperty(name, BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase).GetValue(frm)
     End Function
@@ -142,5 +156,42 @@ Public Class Agent
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Listener.Stop()
+    End Sub
+End Class
+
+''' <summary>
+''' Runs the client PC agent stand-in on this machine and keeps the command lines it prints.
+''' </summary>
+Public Class AgentProgram
+    Implements IDisposable
+
+    Private ReadOnly Agent As Process
+    Public ReadOnly Lines As New List(Of String)
+    ''' <summary>
+    ''' The PC's share folder, named as the console names it from the PC's address.
+    ''' </summary>
+    Public Shared ReadOnly Share As String = "/" & Net.Dns.GetHostEntry("127.0.0.1").HostName & "/ElreRo"
+
+    Public Sub New()
+        Agent = Process.Start(New ProcessStartInfo("mono", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Agent.exe")) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        AddHandler Agent.OutputDataReceived, Sub(s, e)
+                                                 SyncLock Lines
+                                                     If e.Data IsNot Nothing Then Lines.Add(e.Data)
+                                                 End SyncLock
+                                             End Sub
+        Agent.BeginOutputReadLine()
+        Assert.True(Dialogs.WaitFor(Function() Got("Listening on")), "the agent did not start")
+    End Sub
+
+    Public Function Got(ByVal line As String) As Boolean
+        SyncLock Lines
+            Return Lines.Any(Function(l) l.StartsWith(line))
+        End SyncLock
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Agent.Kill()
+        Agent.WaitForExit()
     End Sub
 End Class

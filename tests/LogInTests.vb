@@ -67,10 +67,10 @@ Public Class LogInTests
                  "Insert Into BillType (BillType) Values ('a'); Insert Into Collection (ColAmt) Values ('1')")
         Using answers As New Dialogs
             answers.Answer = DialogResult.No
-            MyProject.Forms.MDIMain.mnuReset.PerformClick()
+            App.Main().mnuReset.PerformClick()
             Assert.All(tables, Sub(t) Assert.Equal(1L, Db.Scalar("Select Count(*) From " & t)))
             answers.Answer = DialogResult.Yes
-            MyProject.Forms.MDIMain.mnuReset.PerformClick()
+            App.Main().mnuReset.PerformClick()
         End Using
         Assert.All(tables, Sub(t) Assert.Equal(0L, Db.Scalar("Select Count(*) From " & t)))
         Assert.Equal(20L, Db.Scalar("Select Count(*) From IPAdd"))

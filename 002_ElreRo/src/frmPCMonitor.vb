@@ -54,16 +54,18 @@ Public Class frmPCMonitor
                 sw.WriteLine("###STARTPC###")
             End If
 
-            ' The command line stays in the writer's buffer while this dialog is open; it reaches
-            ' the client only when Flush runs after the dialog closes.
+            ' The command is flushed before the dialog opens, so the client has made the capture
+            ' or the list by the time the dialog reads it.
             If rbScrCap.Checked = True Then
                 sw.WriteLine("###SCREENCAPTURE###")
+                sw.Flush()
                 frmScrCap.Text = txtClientIP.Text
                 frmScrCap.ShowDialog()
             End If
 
             If rbProcess.Checked = True Then
                 sw.WriteLine("###PROCESSRUN###")
+                sw.Flush()
                 frmViewProgram.Text = txtClientIP.Text
                 frmViewProgram.ShowDialog()
             End If

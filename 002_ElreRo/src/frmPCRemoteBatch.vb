@@ -29,7 +29,7 @@ Public Class frmPCRemoteBatch
         Dim ip As String
 
         For i = 0 To lstIPTo.Items.Count - 1
-            ip = lstIPTo.Items(i)
+            ip = lstIPTo.Items(i) & ""
             ' A failure on one machine shows its message and the loop moves on to the next.
             Try
                 tcpClntSocket = New TcpClient(ip, port)

@@ -42,6 +42,7 @@ Public Class frmPCRemoteCon
             End If
             If rbScrCap.Checked = True Then
                 sendStreamWriter.WriteLine("###SCREENCAPTURE###")
+                sendStreamWriter.Flush()
                 frmScrCap.Text = lblHostName.Text
                 frmScrCap.ShowDialog()
             End If
