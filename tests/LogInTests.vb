@@ -1,10 +1,17 @@
 Imports ElreRo.My
 
 Public Class LogInTests
+    Implements IDisposable
+
+    Private ReadOnly User As String = MyProject.Forms.MDIMain.User.Text
 
     Public Sub New()
         Db.Fresh()
         MyProject.Forms.MDIMain.User.Text = ""
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        MyProject.Forms.MDIMain.User.Text = User
     End Sub
 
     <Fact>

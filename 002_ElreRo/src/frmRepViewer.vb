@@ -83,7 +83,7 @@ Public Class frmRepViewer
         Dim ds As New DataSet
         Dim strQuery As String
         ' DateValue drops the time part, so a record matches at any time on the chosen day.
-        strQuery = "Select * From Bill Where DateValue(ToDate) = ?"
+        strQuery = "Select * From Bill Where DateValue(PayDate) = ?"
         da = New OleDbDataAdapter(strQuery, DBConn)
         ' OleDb binds "?" placeholders by position, and the name "@date" is ignored. The value is
         ' the picker's short-date text in the current culture, which the database must read as the
@@ -284,7 +284,7 @@ Public Class frmRepViewer
         Dim da As OleDbDataAdapter
         Dim ds As New DataSet
         Dim strQuery As String
-        ' Collection records are dated by ColDate, while the other tables use ToDate.
+        ' Collection records are dated by ColDate and bills by PayDate; the other tables use ToDate.
         strQuery = "Select * From Collection Where DateValue(ColDate) = ?"
         da = New OleDbDataAdapter(strQuery, DBConn)
         da.SelectCommand.Parameters.AddWithValue("@date", dtpDate.Text)

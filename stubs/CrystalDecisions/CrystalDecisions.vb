@@ -68,7 +68,7 @@ Namespace CrystalDecisions.Windows.Forms
     Public Class CrystalReportViewer
         Inherits UserControl
 
-        Private ReadOnly grid As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True}
+        Private ReadOnly grid As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False}
         Private source As Object
 
         Public Sub New()
