@@ -3,15 +3,14 @@ Imports ElreRo.My
 Public Class LogInTests
     Implements IDisposable
 
-    Private ReadOnly User As String = MyProject.Forms.MDIMain.User.Text
-
     Public Sub New()
         Db.Fresh()
         MyProject.Forms.MDIMain.User.Text = ""
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        MyProject.Forms.MDIMain.User.Text = User
+        ' A shown main window is logged in as the seed user, as App.Main left it.
+        If MyProject.Forms.MDIMain.Visible Then MyProject.Forms.MDIMain.User.Text = "admin"
     End Sub
 
     <Fact>
