@@ -27,6 +27,32 @@ Public Class EvbeLioTests
         Assert.Contains(Path.DirectorySeparatorChar & folder, SetupLog(folder))
     End Sub
 
+    ''' <summary>
+    ''' Clicks Help Me or the vendor's link and returns what the desktop's opener was handed.
+    ''' </summary>
+    Private Shared Function Opened(ByVal click As Action(Of frmMain)) As String()
+        Opener.Reset()
+        Using frm As New frmMain
+            frm.AppPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+            frm.Show()
+            click(frm)
+        End Using
+        Return Opener.Handed()
+    End Function
+
+    <Fact>
+    Public Sub HelpMeOpensTheLaunchersHelpFile()
+        Dim help = Opened(Sub(frm) frm.btnHelp.PerformClick()).Single()
+        Assert.Equal(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ElreRo.chm"), help)
+        Assert.True(File.Exists(help))
+    End Sub
+
+    <Fact>
+    Public Sub LinkOpensTheVendorsAddress()
+        Dim link = Opened(Sub(frm) GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.LinkURL, {New LinkLabelLinkClickedEventArgs(frm.LinkURL.Links(0))}))
+        Assert.Equal({"http://www.vendorsite.example"}, link)
+    End Sub
+
     <Fact>
     Public Sub ExitClosesTheLauncher()
         Dim frm As New frmMain

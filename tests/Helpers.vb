@@ -133,6 +133,28 @@ Public Module App
 End Module
 
 ''' <summary>
+''' The desktop's opener as the tests see it: the recording xdg-open beside them, first on PATH.
+''' </summary>
+Public Module Opener
+    Private ReadOnly Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
+    Private ReadOnly Record As String = Path.Combine(Folder, "opened.txt")
+
+    Public Sub Reset()
+        File.Delete(Record)
+        Dim search = Environment.GetEnvironmentVariable("PATH")
+        If Not search.StartsWith(Folder & ":") Then Environment.SetEnvironmentVariable("PATH", Folder & ":" & search)
+    End Sub
+
+    ''' <summary>
+    ''' What the opener was handed since the reset, one line each time.
+    ''' </summary>
+    Public Function Handed() As String()
+        Dialogs.WaitFor(Function() File.Exists(Record))
+        Return If(File.Exists(Record), File.ReadAllLines(Record), {})
+    End Function
+End Module
+
+''' <summary>
 ''' Stands for a client PC's agent on this machine: answers one command line with ###OK###.
 ''' </summary>
 Public Class Agent

@@ -25,6 +25,24 @@ Public Class LogInTests
         Assert.True(frm.IsDisposed)
     End Sub
 
+    ''' <summary>
+    ''' ElreRo started as the user starts it: its log-in's Cancel, answered Yes, ends the program.
+    ''' </summary>
+    <Fact>
+    Public Sub CancelOnTheLogInEndsTheProgram()
+        Using program = Process.Start(New ProcessStartInfo("mono", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ElreRo.exe")) With {
+            .UseShellExecute = False, .RedirectStandardError = True})
+            For Each button In {"Cancel", "Yes"}
+                Using click = Process.Start("xdotool", "search --sync --onlyvisible --name ^" & button & "$ mousemove --window %1 5 5 click 1")
+                    Assert.True(click.WaitForExit(20000), button & " was not shown")
+                End Using
+            Next
+            Assert.True(program.WaitForExit(20000), "ElreRo did not end")
+            Assert.Equal("", program.StandardError.ReadToEnd())
+            Assert.Equal(0, program.ExitCode)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub WrongPasswordIsDenied()
         Dim frm = MyProject.Forms.frmLogIn

@@ -28,8 +28,14 @@ Public Class RemoteTests
                                        App.Click(frm.lv)
                                        DirectCast(Part(frm, radio), RadioButton).Checked = True
                                        frm.btnOK.PerformClick()
-                                       Dialogs.WaitFor(Function() answers.Messages.Contains(Executed))
-                                       frm.btnExit.PerformClick()
+                                       ' The monitor's own loop runs while the command executes, as for the user.
+                                       Dim until = Date.Now.AddSeconds(10)
+                                       Dim executing As New Timer With {.Interval = 50, .Enabled = True}
+                                       AddHandler executing.Tick, Sub()
+                                                                      If Not answers.Messages.Contains(Executed) AndAlso Date.Now < until Then Return
+                                                                      executing.Dispose()
+                                                                      frm.btnExit.PerformClick()
+                                                                  End Sub
                                    End Sub)
         App.Main().mnuMonitor.PerformClick()
         Return answers
@@ -65,16 +71,23 @@ Public Class RemoteTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The dialogs open and close on the monitor's send thread while the main window is open, and
+    ''' nothing but the executed message is shown.
+    ''' </summary>
     <Fact>
     Public Sub ScreenCaptureAndProcessListComeFromThePCsShare()
         Dim programs As New List(Of String)
+        Opener.Reset()
         Using answers = Monitor("rbScrCap", Sub(a) a.On("frmScrCap", Sub(f)
                                                                         Assert.Equal("127.0.0.1", f.Text)
                                                                         Dim btnCap = DirectCast(Part(f, "btnCap"), Button)
                                                                         btnCap.PerformClick()
                                                                         btnCap.PerformClick()
                                                                     End Sub))
+            Assert.Equal({Executed}, answers.Messages)
         End Using
+        Assert.Equal({Path.Combine(AgentProgram.Share, "img.bmp")}, Opener.Handed())
         Using capture As New Bitmap(Path.Combine(AgentProgram.Share, "img.bmp"))
             Assert.Equal(Screen.PrimaryScreen.Bounds.Size, capture.Size)
         End Using
@@ -84,7 +97,7 @@ Public Class RemoteTests
                                                                                programs.AddRange(DirectCast(Part(f, "LBox"), ListBox).Items.Cast(Of String))
                                                                                btnView.PerformClick()
                                                                            End Sub))
-            Assert.Contains(Executed, answers.Messages)
+            Assert.Equal({Executed}, answers.Messages)
         End Using
         Assert.NotEmpty(programs)
         Assert.Equal(File.ReadAllLines(Path.Combine(AgentProgram.Share, "proc.txt")).Where(Function(l) l <> ""), programs)
@@ -158,21 +171,30 @@ Public Class RemoteTests
     End Sub
 
     <Fact>
-    Public Sub RemoteControlByNameListsTheNetworksComputers()
+    Public Sub RemoteControlByNameOpensThePCsRunningPrograms()
+        Opener.Reset()
         Using answers As New Dialogs
             answers.On("frmPCRemoteCon", Sub(f)
                                              Dim frm = DirectCast(f, ElreRo.frmPCRemoteCon)
                                              Assert.Contains(Net.Dns.GetHostName(), frm.LBox.Items.Cast(Of String))
                                              frm.LBox.SelectedItem = "localhost"
-                                             frm.radTest.Checked = True
+                                             frm.rbProcess.Checked = True
                                              frm.btnOK.PerformClick()
                                              Dialogs.WaitFor(Function() answers.Messages.Count > 0)
                                              frm.btnClose.PerformClick()
                                          End Sub)
+            answers.On("frmRunProg", Sub(f)
+                                         Dim btnOK = DirectCast(Part(f, "btnOK"), Button)
+                                         btnOK.PerformClick()
+                                         btnOK.PerformClick()
+                                     End Sub)
             App.Main().mnuRemoteCon.PerformClick()
             Assert.Equal({Executed}, answers.Messages)
         End Using
-        Assert.True(Agent.Got("###TEST###"))
+        Assert.True(Agent.Got("###PROCESSRUN###"))
+        Dim handed = Opener.Handed().Single()
+        Assert.Equal(Path.Combine(AgentProgram.Share, "proc.txt"), handed)
+        Assert.True(File.Exists(handed))
     End Sub
 
     <Fact>

@@ -15,16 +15,41 @@ Public Class MDIMain
     ''' <summary>
     ''' Under Mono a dialog that disposes itself, as most forms here do to close, leaves the windows
     ''' it disabled as they were; once idle, those that no open dialog holds are enabled again.
+    ''' The remote send threads open and close dialogs meanwhile, so a copy of the open forms is
+    ''' walked, taken under the lock that Mono holds while it adds or removes one, and each thread,
+    ''' idle in its own loop, enables only its own windows.
     ''' </summary>
     Private Sub Application_Idle(ByVal sender As Object, ByVal e As EventArgs)
-        Dim Dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
-        For Each f As Form In Application.OpenForms
-            If Not f.Enabled AndAlso (Dialog Is Nothing OrElse f Is Dialog) Then f.Enabled = True
+        Dim Forms As Form()
+        SyncLock Application.OpenForms
+            Forms = Application.OpenForms.Cast(Of Form)().ToArray()
+        End SyncLock
+        Dim Dialog As Form = Forms.LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+        For Each f As Form In Forms
+            If Not f.Enabled AndAlso Not f.InvokeRequired AndAlso (Dialog Is Nothing OrElse f Is Dialog) Then f.Enabled = True
         Next
     End Sub
 
-    Private Sub MDIMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    ''' <summary>
+    ''' While the log-in is open, its Application.Exit closes this window; under Mono that ends only
+    ''' the dialog's loop and leaves the program's running, so the window stays and closes after it.
+    ''' </summary>
+    Private Sub MDIMain_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+        LogInOpen = True
         frmLogIn.ShowDialog()
+        LogInOpen = False
+        If ExitAsked Then
+            ' Enabled again first, as the dialog's Dispose leaves it disabled and Close passes over it.
+            Enabled = True
+            Close()
+        End If
+    End Sub
+
+    Private LogInOpen, ExitAsked As Boolean
+
+    Private Sub MDIMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        ExitAsked = LogInOpen
+        e.Cancel = LogInOpen
     End Sub
 
     ''' <summary>
