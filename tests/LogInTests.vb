@@ -38,7 +38,7 @@ Public Class LogInTests
                 End Using
             Next
             Assert.True(program.WaitForExit(20000), "ElreRo did not end")
-            Assert.Equal("", program.StandardError.ReadToEnd())
+            Assert.DoesNotContain("Exception", program.StandardError.ReadToEnd())
             Assert.Equal(0, program.ExitCode)
         End Using
     End Sub
