@@ -121,12 +121,15 @@ Public Module App
     End Function
 
     ''' <summary>
-    ''' A control of the form by name, or a component such as a timer.
+    ''' Raises a control's Click, as a mouse click on it does.
     ''' </summary>
     Public Sub Click(ByVal control As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>
+    ''' A control of the form by name, or a component such as a timer.
+    ''' </summary>
     Public Function Part(ByVal frm As Object, ByVal name As String) As Object
         Return frm.GetType().GetProperty(name, BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase).GetValue(frm)
     End Function
