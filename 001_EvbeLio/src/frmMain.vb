@@ -14,6 +14,7 @@ Public Class frmMain
         ' FirstGradientColor to SecondGradientColor.
         Dim b As New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, PanelHead.Width, PanelHead.Height), FirstGradientColor, SecondGradientColor, 1.0F, False)
         e.Graphics.FillRectangle(b, New Rectangle(1, 0, PanelHead.Width - 1, PanelHead.Height - 1))
+        b.Dispose()
         e.Dispose()
     End Sub
 
@@ -23,10 +24,10 @@ Public Class frmMain
 
     Private Sub btnAdmin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdmin.Click
         Try
-            ' Any failure to start is swallowed, so a missing setup.exe leaves the click with no
-            ' visible effect.
+            ' Any failure to start is shown, so a missing setup.exe is reported.
             Process.Start(AppPath & "\Admin\setup.exe")
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -34,6 +35,7 @@ Public Class frmMain
         Try
             Process.Start(AppPath & "\Client\setup.exe")
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -41,6 +43,7 @@ Public Class frmMain
         Try
             Process.Start(AppPath & "\ElreRo.chm")
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
