@@ -121,7 +121,7 @@ Public Class ListNetworkComputers
             RemoteMachineReply = Ping.Send(RemoteMachineNameOrIp, timeout)
             ' Every control in Pnl must be a NetComp, or the cast throws.
             For Each ctl In Pnl.Controls
-                If CType(ctl, NetComp).MachineName = RemoteMachineNameOrIp Then
+                If CType(ctl, NetComp).IpAddress = RemoteMachineNameOrIp Or CType(ctl, NetComp).MachineName = RemoteMachineNameOrIp Then
                     If CType(ctl, NetComp).Status = NetComp.UserStatus.Offline Then
                         PreStatus = "OffLine"
                     Else
@@ -160,6 +160,8 @@ Public Class ListNetworkComputers
                     PlaySound("Online", RemoteMachineNameOrIp)
                 End If
             Next
+        Finally
+            Ping.Dispose()
         End Try
     End Sub
     Private Sub PlaySound(ByVal Sound As String, ByVal Machine As String)
