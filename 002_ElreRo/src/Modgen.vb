@@ -113,13 +113,23 @@ Module modGen
             DBAdapter = New OleDbDataAdapter("Select ID From Internet", DBConn)
             DBAdapter.Fill(DBSet)
             DBAdapter.Dispose()
-            CloseDBConn()
             DBAdapter.Dispose()
             DBSet.Dispose()
         Catch ex As Exception
             MsgBox(ex.ToString)
+        Finally
+            CloseDBConn()
         End Try
     End Sub
+    ''' <summary>
+    ''' True once the clock has reached AlarmTime, counted forward from StartTime, so a timer tick
+    ''' that comes late still ends the session, and an alarm past midnight waits for the next day.
+    ''' </summary>
+    Function AlarmReached(ByVal AlarmTime As Date, ByVal StartTime As Date) As Boolean
+        Dim ToAlarm As Double = (AlarmTime.TimeOfDay - StartTime.TimeOfDay).TotalSeconds
+        Dim ToNow As Double = (TimeOfDay.TimeOfDay - StartTime.TimeOfDay).TotalSeconds
+        Return (ToAlarm + 86400) Mod 86400 <= (ToNow + 86400) Mod 86400
+    End Function
     ''' <summary>
     ''' Call only while Err still describes the error to report, as inside a Catch block, since it
     ''' reads Err rather than taking an argument.
