@@ -46,7 +46,7 @@ Public Class NetComp
             Return RedSts
         End Get
         Set(ByVal Value As String)
-            Me.Sts = Value
+            Me.RedSts = RedDotStatus.RedLine
             PicStatus.ImageLocation = Application.StartupPath & "\Images\RedDot.png"
 
         End Set
