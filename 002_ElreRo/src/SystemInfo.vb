@@ -4,12 +4,15 @@ Public Class SystemInfo
     Public Function GetDomain() As String
         Dim strDomain As String = ""
         Dim objWMIService As New SelectQuery("Win32_ComputerSystem")
-        Dim objSearch As New ManagementObjectSearcher(objWMIService)
-        ' Returns the Domain of the last instance found, or "" when the query returns none.
-        For Each ob As ManagementObject In objSearch.Get
-            strDomain = ob("Domain")
+        Using objSearch As New ManagementObjectSearcher(objWMIService)
+            ' Returns the Domain of the last instance found, or "" when the query returns none.
+            Using objResults As ManagementObjectCollection = objSearch.Get
+                For Each ob As ManagementObject In objResults
+                    strDomain = ob("Domain")
 
-        Next
+                Next
+            End Using
+        End Using
         Return strDomain
     End Function
 End Class

@@ -30,7 +30,17 @@ Namespace Global.System.Management
         End Property
     End Class
 
+    Public Class ManagementObjectCollection
+        Inherits List(Of ManagementObject)
+        Implements IDisposable
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+    End Class
+
     Public Class ManagementObjectSearcher
+        Implements IDisposable
+
         Private ReadOnly Query As SelectQuery
 
         Public Sub New(ByVal query As SelectQuery)
@@ -40,14 +50,17 @@ Namespace Global.System.Management
         ''' <summary>
         ''' Win32_ComputerSystem is this machine, with its name and its domain or workgroup.
         ''' </summary>
-        Public Function [Get]() As List(Of ManagementObject)
-            Dim found As New List(Of ManagementObject)
+        Public Function [Get]() As ManagementObjectCollection
+            Dim found As New ManagementObjectCollection
             If String.Equals(Query.ClassName, "Win32_ComputerSystem", StringComparison.OrdinalIgnoreCase) Then
                 found.Add(New ManagementObject(New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase) From {
                     {"Name", Environment.MachineName}, {"Domain", MachineDomain()}}))
             End If
             Return found
         End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
 
         Friend Shared Function MachineDomain() As String
             Dim domain = IPGlobalProperties.GetIPGlobalProperties().DomainName
