@@ -173,6 +173,7 @@ Public Class frmIPAdd
     Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
         If lv.SelectedItems.Count = 0 Then
             MsgBox("Select")
+            Exit Sub
         Else
             txtIPAdd.Enabled = True
             ' Sub-item 0 is the item's own text, so this is the PC number and sub-item 1 is the
