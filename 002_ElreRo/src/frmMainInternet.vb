@@ -106,7 +106,7 @@ Public Class frmMainInternet
             frmPC02.lblID.Text = lblID2.Text
         Else
             frmPC02.lblStatus.Text = "Vacant"
-            frmPC02.lblStart.Text = Now
+            frmPC02.lblStart.Text = TimeOfDay
             frmPC02.btnEnd.Enabled = False
             booP2Vacant = True
         End If
