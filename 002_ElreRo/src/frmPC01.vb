@@ -68,7 +68,6 @@ Public Class frmPC01
         txtDuration.Text = "0.00"
         txtCharge.Text = "0.00"
         txtPaid.Text = "0.00"
-        txtPCNote.Text = ""
 
         InsertInfo()
 
@@ -160,7 +159,7 @@ Public Class frmPC01
                                 "', '" & "" & _
                                 "', '" & txtDuration.Text & _
                                 "', '" & txtCharge.Text & _
-                                "', '" & txtPCNote.Text & _
+                                "', '" & Replace(txtPCNote.Text, "'", "''") & _
                                 "', '" & txtPaid.Text & _
                                 "', '" & lblStatus.Text & _
                                 "', '" & chkAlarm.CheckState & _
@@ -170,7 +169,11 @@ Public Class frmPC01
         OpenDBConn()
         DBCommand.Connection = DBConn
          
-        DBCommand.ExecuteNonQuery()
+        Try
+            DBCommand.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Error No:" & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+        End Try
         DBCommand.Dispose()
         CloseDBConn()
 
@@ -241,7 +244,7 @@ Public Class frmPC01
         mySec += 1
 
         txtDuration.Text = FormatNumber(mySec / 60)
-        txtCharge.Text = FormatCurrency(Val(txtDuration.Text) * xRate / 60)
+        txtCharge.Text = FormatCurrency(CDbl(txtDuration.Text) * xRate / 60)
 
         If chkAlarm.Checked Then
             CheckAlarm()
@@ -258,14 +261,16 @@ Public Class frmPC01
 
         DBAdapter.SelectCommand = New OleDb.OleDbCommand("Select * from Internet Where IntID ='" & lblID.Text & "' AND AlarmSet = True", DBConn)
         DBAdapter.Fill(DBSet)
+        DBConn.Close()
 
         If DBSet.Tables(0).Rows.Count > 0 Then
-            If DBSet.Tables(0).Rows(0).Item(14) = TimeOfDay Then
+            If AlarmReached(DBSet.Tables(0).Rows(0).Item(14), lblStart.Text) Then
 
                 Try
                     StopUsage()
                     tmEnd.Enabled = False
                     trSendMessage = New Thread(AddressOf blockScreen)
+                    trSendMessage.IsBackground = True
                     trSendMessage.Start()
 
                 Catch ex As Exception
@@ -321,7 +326,7 @@ Public Class frmPC01
     Public Sub blockScreen()
         Dim s As String = lblIPNo.Text
         Dim serverPort As Integer = 63000
-        Dim myClient As TcpClient
+        Dim myClient As TcpClient = Nothing
         Dim myNetworkStream As NetworkStream
         Try
 
@@ -346,7 +351,9 @@ Public Class frmPC01
             sw.Close()
             myNetworkStream.Close()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+        Finally
+            If myClient IsNot Nothing Then myClient.Close()
         End Try
         
     End Sub
@@ -356,7 +363,7 @@ Public Class frmPC01
     End Sub
 
     Private Sub createID()
-        lblID.Text = DateTime.Now.ToString().GetHashCode().ToString("x")
+        lblID.Text = (DateTime.Now.ToString() & Me.Text).GetHashCode().ToString("x")
     End Sub
 
     Private Sub txtPaid_MaskInputRejected(ByVal sender As Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles txtPaid.MaskInputRejected
