@@ -158,7 +158,11 @@ Public Class frmPC02
         DBCommand.CommandText = "Insert Into Internet (IntID,PCNo,ToDate,StartTime, EndTime, Duration,Charge,PCNote,Paid,Status,AlarmSet, AlarmTime,UserID) Values ('" & lblID.Text & "' , '" & Me.Text & "', '" & CDate(MainDate) & "', '" & lblStart.Text & "', '', '" & txtDuration.Text & "', '" & txtCharge.Text & "', '" & Replace(txtPCNote.Text, "'", "''") & "', '" & Replace(txtPaid.Text, "'", "''") & "', '" & lblStatus.Text & "', '" & CInt(chkAlarm.CheckState) & "', '" & dtpAlarm.Text & "','" & Replace(MDIMain.User.Text, "'", "''") & "')"
         OpenDBConn()
         DBCommand.Connection = DBConn
-        DBCommand.ExecuteNonQuery()
+        Try
+            DBCommand.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Error No:" & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+        End Try
         DBCommand.Dispose()
         CloseDBConn()
     End Sub
@@ -210,7 +214,7 @@ Public Class frmPC02
         txtDuration.Text = FormatNumber(mySec2 / 60)
         ' Charge is minutes times xRate divided by 60, so xRate is an hourly rate. For example, 90
         ' seconds gives 1.50 minutes, and at an xRate of 60 that is 1.50.
-        txtCharge.Text = FormatCurrency(Val(txtDuration.Text) * modGen.xRate / 60)
+        txtCharge.Text = FormatCurrency(CDbl(txtDuration.Text) * modGen.xRate / 60)
 
         If chkAlarm.Checked = True Then
             CheckAlarm()
@@ -268,8 +272,9 @@ Public Class frmPC02
         Dim serverIP As String = lblIPNo.Text
         Dim port As Integer = 63000
 
+        Dim client As TcpClient = Nothing
         Try
-            Dim client As New TcpClient(serverIP, port)
+            client = New TcpClient(serverIP, port)
             Dim theStream As NetworkStream = client.GetStream()
             Dim theWriter As New StreamWriter(theStream)
 
@@ -286,6 +291,9 @@ Public Class frmPC02
             theWriter.Close()
             theStream.Close()
         Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            If client IsNot Nothing Then client.Close()
         End Try
 
     End Sub
@@ -295,24 +303,26 @@ Public Class frmPC02
         OpenDBConn()
         DBAdapter.SelectCommand = New OleDbCommand("Select * from Internet Where IntID ='" & lblID.Text & "' AND AlarmSet = True", DBConn)
         DBAdapter.Fill(DBSet)
+        DBConn.Close()
         Dim X As Integer
         If DBSet.Tables(0).Rows.Count > 0 Then
-            ' The stored alarm time is compared with the current time once per tick, so the stop
-            ' only fires if a tick lands on that exact second. X is never assigned, so the first
-            ' row is read.
-            If DBSet.Tables(0).Rows(X).Item(14) = TimeOfDay Then
+            ' The stored alarm time is checked once per tick, and a late tick still fires the
+            ' stop. X is never assigned, so the first row is read.
+            If AlarmReached(DBSet.Tables(0).Rows(X).Item(14), lblStart.Text) Then
                 Try
                     StopUsage()
                     tmEnd.Enabled = False
                     ' The client call runs on its own thread, so the TCP connect and the wait for
                     ' the reply do not hold up the form.
                     trSendMessage = New Thread(AddressOf blockScreen)
+                    trSendMessage.IsBackground = True
                     trSendMessage.Start()
                 Catch ex As Exception
                     MsgBox(Err.Number)
                 End Try
             End If
         End If
+        DBAdapter.Dispose() : DBSet.Dispose()
     End Sub
 
     ''' <summary>
@@ -325,9 +335,9 @@ Public Class frmPC02
     End Sub
 
     Private Sub createID()
-        ' The ID is a hex hash of the current time text, so two starts in the same second get the
-        ' same ID.
-        lblID.Text = System.DateTime.Now.ToString().GetHashCode().ToString("x")
+        ' The ID is a hex hash of the current time text and this PC's name, so starts on two PCs
+        ' in the same second get different IDs.
+        lblID.Text = (System.DateTime.Now.ToString() & Me.Text).GetHashCode().ToString("x")
     End Sub
 
     Private Sub lblStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
