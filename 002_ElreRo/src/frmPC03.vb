@@ -62,14 +62,13 @@ Public Class frmPC03
             Return
         End If
 
-        ' The ID is the hex hash of the current time text. Two starts in the same second get the
-        ' same ID.
+        ' The ID is the hex hash of the current time text joined with this PC's name, so starts
+        ' on different PCs in the same second get different IDs.
         createID()
         StatActive()
         txtDuration.Text = "0.00"
         txtCharge.Text = "0.00"
         txtPaid.Text = "0.00"
-        txtPCNote.Text = ""
 
         ' This runs after StatActive and after the fields are zeroed, so the new row starts as
         ' "Active" with zero amounts. lblStart holds the last time tmStart displayed.
@@ -178,7 +177,11 @@ Public Class frmPC03
         OpenDBConn()
 
         DBCommand.Connection = DBConn
-        DBCommand.ExecuteNonQuery()
+        Try
+            DBCommand.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Error No:" & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+        End Try
         DBCommand.Parameters.Clear()
         DBCommand.Dispose()
         CloseDBConn()
@@ -252,7 +255,7 @@ Public Class frmPC03
         txtDuration.Text = FormatNumber((mySec3 / 60), -1)
         ' The charge is the displayed minutes times the hourly rate in xRate, divided by 60. For
         ' example, 1.50 minutes at a rate of 3.00 gives 0.075.
-        txtCharge.Text = FormatCurrency((Val(txtDuration.Text) * xRate) / 60, -1)
+        txtCharge.Text = FormatCurrency((CDbl(txtDuration.Text) * xRate) / 60, -1)
 
         If chkAlarm.Checked = True Then
             CheckAlarm()
@@ -317,8 +320,9 @@ Public Class frmPC03
         Dim port As Int32 = 63000
 
         Dim Sender As String
+        Dim client As TcpClient = Nothing
         Try
-            Dim client As New TcpClient(server, port)
+            client = New TcpClient(server, port)
             Dim mystream As NetworkStream = client.GetStream
 
             Dim streamw As StreamWriter = New StreamWriter(mystream)
@@ -335,7 +339,11 @@ Public Class frmPC03
             streamw.Close()
             mystream.Close()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+        Finally
+            If client IsNot Nothing Then
+                client.Close()
+            End If
         End Try
 
     End Sub
@@ -349,12 +357,13 @@ Public Class frmPC03
         ' Returns no row unless the alarm has been saved as set for this ID.
         DBAdapter.SelectCommand = New OleDb.OleDbCommand("Select * from Internet Where IntID ='" & lblID.Text & "' AND AlarmSet = True", DBConn)
         DBAdapter.Fill(DBSet)
+        DBConn.Close()
 
         If DBSet.Tables(0).Rows.Count > 0 Then
             ' The alarm time is read by column position, so the Internet table must keep it at
-            ' index 14. i is never assigned, so only the first row is used. The stop fires only on
-            ' the tick whose time of day matches the stored value exactly.
-            If DBSet.Tables(0).Rows(i).Item(14) = TimeOfDay Then
+            ' index 14. i is never assigned, so only the first row is used. The stop fires on the
+            ' first tick at or after the stored time.
+            If AlarmReached(DBSet.Tables(0).Rows(i).Item(14), lblStart.Text) Then
                 Try
                     StopUsage()
                     tmEnd.Enabled = False
@@ -362,6 +371,7 @@ Public Class frmPC03
                     ' The client call runs on its own thread so the window does not wait on the
                     ' TCP connect and read.
                     trSendMessage = New Thread(AddressOf blockScreen)
+                    trSendMessage.IsBackground = True
                     trSendMessage.Start()
 
                 Catch ex As Exception
@@ -380,7 +390,7 @@ Public Class frmPC03
     End Sub
 
     Private Sub createID()
-        lblID.Text = DateTime.Now.ToString.GetHashCode.ToString("x")
+        lblID.Text = (DateTime.Now.ToString & Me.Text).GetHashCode.ToString("x")
     End Sub
 
     Private Sub txtPaid_MaskInputRejected(ByVal sender As Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles txtPaid.MaskInputRejected
