@@ -62,7 +62,6 @@ Public Class frmPC04
             txtDuration.Text = "0.00"
             txtCharge.Text = "0.00"
             txtPaid.Text = "0.00"
-            txtPCNote.Text = ""
             InsertInfo()
             booP4Active = True
             booP4Vacant = False
@@ -165,7 +164,11 @@ Public Class frmPC04
 
         OpenDBConn()
         DBCommand.Connection = DBConn
-        DBCommand.ExecuteNonQuery()
+        Try
+            DBCommand.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Error No:" & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+        End Try
         DBCommand.Dispose()
         CloseDBConn()
     End Sub
@@ -233,7 +236,7 @@ Public Class frmPC04
         ' Example: 90 ticks give 1.5 minutes; at a rate of 3.00 that is 1.5 * 3 / 60 = 0.075.
         txtDuration.Text = FormatNumber(mySec4 / 60, -1)
         ' Charge is computed from the duration text as displayed, not from mySec4.
-        txtCharge.Text = FormatCurrency(Val(txtDuration.Text) * xRate / 60, -1)
+        txtCharge.Text = FormatCurrency(CDbl(txtDuration.Text) * xRate / 60, -1)
 
         If chkAlarm.Checked = True Then
             CheckAlarm()
@@ -284,14 +287,15 @@ Public Class frmPC04
     End Sub
     ''' <summary>
     ''' Sends one line to the client PC on port 63000 and waits for one reply line. Only "###OK###"
-    ''' produces a message; any exception is swallowed, so an unreachable PC stays silent.
+    ''' produces that message; any exception shows its own, so an unreachable PC is reported.
     ''' </summary>
     Sub blockScreen()
         Dim ip As String = lblIPNo.Text
         Dim port As Integer = 63000
+        Dim client As System.Net.Sockets.TcpClient = Nothing
 
         Try
-            Dim client As New System.Net.Sockets.TcpClient(ip, port)
+            client = New System.Net.Sockets.TcpClient(ip, port)
             Dim ns As System.Net.Sockets.NetworkStream = client.GetStream
             Dim sw As New System.IO.StreamWriter(ns)
             sw.WriteLine("###WARNING2###")
@@ -306,6 +310,9 @@ Public Class frmPC04
             sw.Close()
             ns.Close()
         Catch ex1 As Exception
+            MsgBox(ex1.Message)
+        Finally
+            If client IsNot Nothing Then client.Close()
         End Try
     End Sub
     ''' <summary>
@@ -320,11 +327,12 @@ Public Class frmPC04
         DBAdapter.SelectCommand = New OleDb.OleDbCommand("Select * from Internet Where IntID = ? AND AlarmSet = True", DBConn)
         DBAdapter.SelectCommand.Parameters.AddWithValue("@IntID", lblID.Text)
         DBAdapter.Fill(DBSet)
+        DBConn.Close()
         Dim counter As Integer
         If DBSet.Tables(0).Rows.Count > 0 Then
             ' Column 14 is taken by position, so the column order of Internet must not change. The
-            ' stop fires only on the tick whose time of day equals the stored time.
-            If DBSet.Tables(0).Rows(counter)(14) = TimeOfDay Then
+            ' stop fires on the first tick at or after the stored time.
+            If AlarmReached(DBSet.Tables(0).Rows(counter)(14), lblStart.Text) Then
                 Try
                     StopUsage()
                     tmEnd.Enabled = False
@@ -332,6 +340,7 @@ Public Class frmPC04
                     ' The block request runs on its own thread so the TCP connect and the wait for
                     ' the reply do not freeze this form.
                     trSendMessage = New System.Threading.Thread(New System.Threading.ThreadStart(AddressOf blockScreen))
+                    trSendMessage.IsBackground = True
 
                     trSendMessage.Start()
                     Exit Sub
@@ -350,11 +359,11 @@ Public Class frmPC04
         UpdateInfo()
     End Sub
     ''' <summary>
-    ''' Two starts within the same second give the same time string and so the same ID. A negative
-    ''' hash prints as 8 hex digits, for example -1 becomes "ffffffff".
+    ''' The time string carries this PC's name, so starts on two PCs in the same second differ. A
+    ''' negative hash prints as 8 hex digits, for example -1 becomes "ffffffff".
     ''' </summary>
     Private Sub createID()
-        Dim str As String = DateTime.Now.ToString
+        Dim str As String = DateTime.Now.ToString & Me.Text
         Dim myNum As Integer = 0
         myNum = str.GetHashCode
         Me.lblID.Text = myNum.ToString("x")
