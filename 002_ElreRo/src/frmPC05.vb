@@ -67,7 +67,6 @@ Public Class frmPC05
             txtDuration.Text = "0.00"
             txtCharge.Text = "0.00"
             txtPaid.Text = "0.00"
-            txtPCNote.Text = ""
             InsertInfo()
 
             booP5Active = True
@@ -157,7 +156,11 @@ Public Class frmPC05
         DBCommand.Parameters.AddWithValue("@UserID", MDIMain.User.Text)
         OpenDBConn()
         DBCommand.Connection = DBConn
-        DBCommand.ExecuteNonQuery()
+        Try
+            DBCommand.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Error No:" & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+        End Try
         DBCommand.Dispose()
         CloseDBConn()
     End Sub
@@ -227,7 +230,7 @@ Public Class frmPC05
         txtDuration.Text = FormatNumber(mySec5 / 60, -1)
         ' Duration is minutes and xRate is applied per hour. For example, 90 ticks give 1.50
         ' minutes, and at xRate 3 the charge is 1.5 * 3 / 60 = 0.075 before formatting.
-        txtCharge.Text = FormatCurrency(Val(txtDuration.Text) * xRate / 60, -1)
+        txtCharge.Text = FormatCurrency(CDbl(txtDuration.Text) * xRate / 60, -1)
 
         If chkAlarm.Checked = True Then
             CheckAlarm()
@@ -284,8 +287,9 @@ Public Class frmPC05
     Public Sub blockScreen()
         Dim strIP As String = lblIPNo.Text
         Dim iPort As Integer = 63000
+        Dim tcSocket As TcpClient = Nothing
         Try
-            Dim tcSocket As TcpClient = New TcpClient(strIP, iPort)
+            tcSocket = New TcpClient(strIP, iPort)
             Dim nswStream As NetworkStream = tcSocket.GetStream
             Dim sw As New StreamWriter(nswStream)
             sw.WriteLine("###WARNING2###")
@@ -301,6 +305,9 @@ Public Class frmPC05
             sw.Close()
             nswStream.Close()
         Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            If tcSocket IsNot Nothing Then tcSocket.Close()
         End Try
     End Sub
 
@@ -315,25 +322,28 @@ Public Class frmPC05
         DBAdapter.SelectCommand = New OleDbCommand("Select * from Internet Where IntID = ? AND AlarmSet = True", DBConn)
         DBAdapter.SelectCommand.Parameters.AddWithValue("@IntID", lblID.Text)
         DBAdapter.Fill(DBSet)
+        DBAdapter.Dispose()
+        DBConn.Close()
 
 
         If DBSet.Tables(0).Rows.Count > 0 Then
-            ' Reads column 14 by position, so it depends on the column order of Internet. The row
-            ' matches only when that value equals the current time of day to the second, which is
-            ' why this runs on every tick.
-            If DBSet.Tables(0).Rows(i).Item(14) = TimeOfDay Then
+            ' Reads column 14 by position, so it depends on the column order of Internet. The stop
+            ' fires on the first tick at or after that time.
+            If AlarmReached(DBSet.Tables(0).Rows(i).Item(14), lblStart.Text) Then
                 Try
                     ' StopUsage runs before the block message, so the session row is closed even
                     ' if the client PC cannot be reached.
                     StopUsage()
                     tmEnd.Enabled = False
                     trSendMessage = New Threading.Thread(AddressOf blockScreen)
+                    trSendMessage.IsBackground = True
                     trSendMessage.Start()
                 Catch ex As Exception
                     MsgBox(Err.Number)
                 End Try
             End If
         End If
+        DBSet.Dispose()
     End Sub
 
     Private Sub chkAlarm_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAlarm.CheckedChanged
@@ -343,8 +353,8 @@ Public Class frmPC05
     End Sub
 
     Private Sub createID()
-        ' Starts within the same second produce the same text and therefore the same IntID.
-        lblID.Text = DateTime.Now.ToString().GetHashCode().ToString("x")
+        ' The time text carries this PC's name, so starts on two PCs within the same second differ.
+        lblID.Text = (DateTime.Now.ToString() & Me.Text).GetHashCode().ToString("x")
     End Sub
 
     Private Sub txtPaid_MaskInputRejected(ByVal sender As Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles txtPaid.MaskInputRejected
