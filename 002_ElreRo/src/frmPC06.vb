@@ -64,7 +64,6 @@ Public Class frmPC06
         txtDuration.Text = "0.00"
         txtCharge.Text = "0.00"
         txtPaid.Text = "0.00"
-        txtPCNote.Text = ""
         InsertInfo()
         booP6Active = True
         booP6Vacant = False
@@ -145,7 +144,11 @@ Public Class frmPC06
         DBCommand.Parameters.AddWithValue("@UserID", MDIMain.User.Text)
         OpenDBConn()
         DBCommand.Connection = DBConn
-        DBCommand.ExecuteNonQuery()
+        Try
+            DBCommand.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Error No:" & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+        End Try
         DBCommand.Dispose()
         CloseDBConn()
     End Sub
@@ -210,7 +213,7 @@ Public Class frmPC06
         ' Duration is in minutes and xRate is divided by 60, so xRate is a rate per hour. For
         ' example, 90 ticks give "1.50" minutes, and at a rate of 3 that is 1.5 × 3 / 60 = 0.075,
         ' shown as 0.08.
-        txtCharge.Text = FormatCurrency(Val(txtDuration.Text) * xRate / 60)
+        txtCharge.Text = FormatCurrency(CDbl(txtDuration.Text) * xRate / 60)
         If chkAlarm.Checked = True Then
             CheckAlarm()
         End If
@@ -260,7 +263,7 @@ Public Class frmPC06
     End Sub
     ''' <summary>
     ''' Sends one line to the client on port 63000 and confirms only on an "###OK###" reply. Any
-    ''' connection or read failure is ignored without a message.
+    ''' connection or read failure shows its message.
     ''' </summary>
     Public Sub blockScreen()
         Dim ClientIP As String
@@ -291,7 +294,9 @@ Public Class frmPC06
             Stream.Close()
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+        Finally
+            If myClient IsNot Nothing Then myClient.Close()
         End Try
     End Sub
     Private Sub CheckAlarm()
@@ -302,17 +307,19 @@ Public Class frmPC06
         DBAdapter.SelectCommand = New OleDbCommand("Select * from Internet Where IntID = ? AND AlarmSet = True", DBConn)
         DBAdapter.SelectCommand.Parameters.AddWithValue("@IntID", lblID.Text)
         DBAdapter.Fill(DBSet)
+        DBConn.Close()
         Dim i As Integer
         If DBSet.Tables(0).Rows.Count > 0 Then
-            ' Only the first row is read, since i is never set. The match is exact to the second,
-            ' so the session stops only on a tick whose time of day equals the stored value.
-            If DBSet.Tables(0).Rows(i).Item(14) = TimeOfDay Then
+            ' Only the first row is read, since i is never set. The session
+            ' stops on the first tick at or after the stored time.
+            If AlarmReached(DBSet.Tables(0).Rows(i).Item(14), lblStart.Text) Then
                 Try
                     StopUsage()
                     tmEnd.Enabled = False
                     ' The stop message goes out on its own thread, so the connect and the wait for
                     ' the client's one-line reply do not freeze the form.
                     trSendMessage = New Thread(AddressOf blockScreen)
+                    trSendMessage.IsBackground = True
                     trSendMessage.Start()
                 Catch ex As Exception
                     MsgBox(Err.Number)
@@ -329,9 +336,9 @@ Public Class frmPC06
         UpdateInfo()
     End Sub
     Private Sub createID()
-        ' The ID is the hex hash of the current time text, so two starts within the same second
-        ' get the same ID.
-        lblID.Text = System.DateTime.Now.ToString().GetHashCode().ToString("x")
+        ' The ID is the hex hash of the current time text and this PC's name, so starts on two
+        ' PCs within the same second get different IDs.
+        lblID.Text = (System.DateTime.Now.ToString() & Me.Text).GetHashCode().ToString("x")
     End Sub
 
     Private Sub txtPaid_MaskInputRejected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles txtPaid.MaskInputRejected
