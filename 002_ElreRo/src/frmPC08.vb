@@ -63,7 +63,6 @@ Public Class frmPC08
         txtDuration.Text = "0.00"
         txtCharge.Text = "0.00"
         txtPaid.Text = "0.00"
-        txtPCNote.Text = ""
         InsertInfo()
         booP8Active = True
         booP8Vacant = False
@@ -151,7 +150,11 @@ Public Class frmPC08
         DBCommand.Parameters.AddWithValue("@UserID", MDIMain.User.Text)
         OpenDBConn()
         DBCommand.Connection = DBConn
-        DBCommand.ExecuteNonQuery()
+        Try
+            DBCommand.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Error No:" & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+        End Try
         DBCommand.Dispose()
         CloseDBConn()
     End Sub
@@ -222,7 +225,7 @@ Public Class frmPC08
         txtDuration.Text = FormatNumber(mySec8 / 60)
         ' Duration is in minutes and xRate is charged per 60 minutes. For example, 90 ticks give
         ' 1.50 minutes, and with xRate 3 that is 1.50 * 3 / 60 = 0.075.
-        txtCharge.Text = FormatCurrency(Val(txtDuration.Text) * xRate / 60)
+        txtCharge.Text = FormatCurrency(CDbl(txtDuration.Text) * xRate / 60)
         If chkAlarm.Checked = True Then
             CheckAlarm()
         End If
@@ -278,26 +281,27 @@ Public Class frmPC08
 
         Try
 
-            Dim client As New TcpClient(clientIP, clientPort)
-            Dim networkStream As NetworkStream = client.GetStream()
+            Using client As New TcpClient(clientIP, clientPort)
+                Dim networkStream As NetworkStream = client.GetStream()
 
-            Dim writer As New StreamWriter(networkStream)
-            writer.WriteLine("###WARNING2###")
-            writer.Flush()
+                Dim writer As New StreamWriter(networkStream)
+                writer.WriteLine("###WARNING2###")
+                writer.Flush()
 
-            Dim reader As New StreamReader(networkStream)
-            Dim response As String = reader.ReadLine()
+                Dim reader As New StreamReader(networkStream)
+                Dim response As String = reader.ReadLine()
 
-            If response = "###OK###" Then
-                MsgBox("Operation has been executed on client PC!", MsgBoxStyle.Information, "Executed")
-            End If
+                If response = "###OK###" Then
+                    MsgBox("Operation has been executed on client PC!", MsgBoxStyle.Information, "Executed")
+                End If
 
-            reader.Close()
-            writer.Close()
-            networkStream.Close()
+                reader.Close()
+                writer.Close()
+                networkStream.Close()
+            End Using
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -313,11 +317,13 @@ Public Class frmPC08
         DBAdapter.SelectCommand = New OleDb.OleDbCommand("Select * from Internet Where IntID = ? AND AlarmSet = True", DBConn)
         DBAdapter.SelectCommand.Parameters.AddWithValue("@IntID", lblID.Text)
         DBAdapter.Fill(DBSet)
+        DBAdapter.Dispose()
+        CloseDBConn()
         If DBSet.Tables(0).Rows.Count > 0 Then
             ' Reads column position 14 of the returned row, so this depends on the table's column
-            ' order. It matches the current time to the second. Because it is checked once per
-            ' tmEnd tick, the stop fires on the tick where the clock equals that value.
-            If DBSet.Tables(0).Rows(i).Item(14) = TimeOfDay Then
+            ' order. It fires on the first tmEnd tick at or after that time, so a tick that skips
+            ' the exact second still stops the session.
+            If AlarmReached(DBSet.Tables(0).Rows(i).Item(14), lblStart.Text) Then
                 Try
                     ' StopUsage runs first so the end time, duration and charge are written before
                     ' the client is contacted.
@@ -326,12 +332,14 @@ Public Class frmPC08
                     ' Runs on its own thread so the connect and the wait for a reply do not freeze
                     ' the counter screen.
                     trSendMessage = New Thread(AddressOf blockScreen)
+                    trSendMessage.IsBackground = True
                     trSendMessage.Start()
                 Catch ex As Exception
                     MsgBox(Err.Number)
                 End Try
             End If
         End If
+        DBSet.Dispose()
     End Sub
 
     Private Sub chkAlarm_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAlarm.CheckedChanged
@@ -339,8 +347,8 @@ Public Class frmPC08
     End Sub
 
     Private Sub createID()
-        ' Two starts within the same clock second produce the same text, and so the same ID.
-        lblID.Text = DateTime.Now.ToString().GetHashCode().ToString("x")
+        ' The text carries this PC's name, so starts on two PCs in the same second get two IDs.
+        lblID.Text = (DateTime.Now.ToString() & Me.Text).GetHashCode().ToString("x")
     End Sub
 
     Private Sub txtPaid_MaskInputRejected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles txtPaid.MaskInputRejected
