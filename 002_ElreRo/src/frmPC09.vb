@@ -81,7 +81,6 @@ Public Class frmPC09
             txtDuration.Text = "0.00"
             txtCharge.Text = "0.00"
             txtPaid.Text = "0.00"
-            txtPCNote.Text = ""
             Call InsertInfo()
 
             booP9Active = True
@@ -177,7 +176,11 @@ Public Class frmPC09
         End With
         OpenDBConn()
         DBCommand.Connection = DBConn
-        DBCommand.ExecuteNonQuery()
+        Try
+            DBCommand.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Error No:" & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+        End Try
         DBCommand.Dispose()
         CloseDBConn()
 
@@ -256,7 +259,7 @@ Public Class frmPC09
         ' With mySec9 = 90 this shows 1.50 minutes. With xRate = 3.00, the charge is 1.5 * 3 / 60
         ' = 0.075, shown rounded to the regional currency digits.
         txtDuration.Text = FormatNumber(mySec9 / 60, -1, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
-        txtCharge.Text = FormatCurrency(Val(txtDuration.Text) * xRate / 60, -1, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
+        txtCharge.Text = FormatCurrency(CDbl(txtDuration.Text) * xRate / 60, -1, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
 
         ' While the alarm is on, the database is queried on every tick.
         If chkAlarm.Checked = True Then
@@ -324,6 +327,7 @@ Public Class frmPC09
         strIPadd = lblIPNo.Text
         Dim iPort As Integer
         iPort = 63000
+        Dim tcpClient As TcpClient = Nothing
 
         Try
             Dim netStream As NetworkStream
@@ -332,8 +336,8 @@ Public Class frmPC09
             Dim mWriter As StreamWriter
             ' Sends one line to port 63000 and then waits on ReadLine for one reply line. The
             ' message box appears only on an exact "###OK###". Any connection or read error is
-            ' ignored.
-            Dim tcpClient As New TcpClient(strIPadd, iPort)
+            ' shown.
+            tcpClient = New TcpClient(strIPadd, iPort)
 
             netStream = tcpClient.GetStream()
 
@@ -352,6 +356,11 @@ Public Class frmPC09
             mWriter.Close()
             netStream.Close()
         Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            If tcpClient IsNot Nothing Then
+                tcpClient.Close()
+            End If
         End Try
 
     End Sub
@@ -370,14 +379,15 @@ Public Class frmPC09
 
         'STEP 3.
         DBAdapter.Fill(DBSet)
+        DBConn.Close()
 
         'STEP 4.
         Dim i As Integer
         If DBSet.Tables(0).Rows.Count > 0 Then
             ' Column 14 is read by position, so reordering the Internet table changes what is
-            ' compared. The stop fires only on the tick whose time equals the stored value
-            ' exactly.
-            If DBSet.Tables(0).Rows(i).Item(14) = TimeOfDay Then
+            ' compared. The stop fires on the first tick at or after the stored
+            ' time.
+            If AlarmReached(DBSet.Tables(0).Rows(i).Item(14), lblStart.Text) Then
                 Try
                     ' The session is closed before the client is contacted, so the row is finished
                     ' even if the client cannot be reached.
@@ -386,6 +396,7 @@ Public Class frmPC09
                     ' blockScreen runs on its own thread because the connect and ReadLine can
                     ' block the UI.
                     trSendMessage = New Thread(AddressOf Me.blockScreen)
+                    trSendMessage.IsBackground = True
                     trSendMessage.Start()
                 Catch ex As Exception
                     MsgBox(Err.Number)
@@ -398,8 +409,8 @@ Public Class frmPC09
         UpdateInfo()
     End Sub
     Private Sub createID()
-        ' Two starts within the same second produce the same ID.
-        lblID.Text = Date.Now.ToString.GetHashCode.ToString("x")
+        ' The PC's name is joined, so starts on two PCs within the same second get two IDs.
+        lblID.Text = (Date.Now.ToString & Me.Text).GetHashCode.ToString("x")
     End Sub
     Private Sub txtPaid_MaskInputRejected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles txtPaid.MaskInputRejected
 
