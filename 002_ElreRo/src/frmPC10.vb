@@ -64,9 +64,8 @@ Public Class frmPC10
         txtDuration.Text = "0.00"
         txtCharge.Text = "0.00"
         txtPaid.Text = "0.00"
-        txtPCNote.Text = ""
         ' The row is inserted after the fields are reset, so it starts with zero duration, charge
-        ' and paid, and an empty note.
+        ' and paid, and the entered note.
         InsertInfo()
         booP10Active = True
         booP10Vacant = False
@@ -142,7 +141,11 @@ Public Class frmPC10
         DBCommand.Parameters.AddWithValue("@UserID", MDIMain.User.Text)
         OpenDBConn()
         DBCommand.Connection = DBConn
-        DBCommand.ExecuteNonQuery()
+        Try
+            DBCommand.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Error No:" & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+        End Try
         DBCommand.Parameters.Clear()
         DBCommand.Dispose()
         CloseDBConn()
@@ -212,7 +215,7 @@ Public Class frmPC10
         ' mySec10 counts seconds, so 90 ticks show 1.50 minutes. The charge is minutes times xRate
         ' divided by 60: at xRate 3 that gives 0.075, shown as currency.
         txtDuration.Text = FormatNumber(mySec10 / 60)
-        txtCharge.Text = FormatCurrency((Val(txtDuration.Text) * xRate / 60))
+        txtCharge.Text = FormatCurrency((CDbl(txtDuration.Text) * xRate / 60))
         ' While the box is checked, the database is queried on every one-second tick.
         If chkAlarm.Checked = True Then CheckAlarm()
     End Sub
@@ -264,15 +267,16 @@ Public Class frmPC10
         strIPAdd = lblIPNo.Text
         Dim port As Integer = 63000
         Dim message As String
+        Dim client As TcpClient = Nothing
         Try
 
-            Dim client As New TcpClient(strIPAdd, port)
+            client = New TcpClient(strIPAdd, port)
             Dim NtwkStream As NetworkStream = client.GetStream()
             Dim output As New StreamWriter(NtwkStream)
             Dim input As StreamReader
 
             ' The client gets one line and replies with one line. Only "###OK###" shows a
-            ' confirmation, and any socket error is swallowed.
+            ' confirmation, and any socket error is shown.
             output.WriteLine("###WARNING2###")
             output.Flush()
             input = New System.IO.StreamReader(NtwkStream)
@@ -286,7 +290,9 @@ Public Class frmPC10
             output.Close()
             NtwkStream.Close()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+        Finally
+            If client IsNot Nothing Then client.Close()
         End Try
     End Sub
 #End Region 'Popup
@@ -298,16 +304,18 @@ Public Class frmPC10
         OpenDBConn()
         DBAdapter.SelectCommand = New OleDb.OleDbCommand("Select * from Internet Where IntID ='" & lblID.Text & "' AND AlarmSet = True", DBConn)
         DBAdapter.Fill(DBSet)
+        DBConn.Close()
         If DBSet.Tables(0).Rows.Count > 0 Then
-            ' This compares column 14 of the row, in Select * order, with the current time. Only
-            ' an exact match on a tick ends the session.
-            If DBSet.Tables(0).Rows(intRow)(14) = TimeOfDay() Then
+            ' This compares column 14 of the row, in Select * order, with the current time. The
+            ' first tick at or after it ends the session.
+            If AlarmReached(DBSet.Tables(0).Rows(intRow)(14), lblStart.Text) Then
                 Try
                     StopUsage()
                     tmEnd.Enabled = False
                     ' The client is contacted on its own thread, so the socket connect and read do
                     ' not hold up the form.
                     trSendMessage = New Threading.Thread(AddressOf blockScreen)
+                    trSendMessage.IsBackground = True
                     trSendMessage.Start()
 
                 Catch ex As Exception
@@ -315,6 +323,8 @@ Public Class frmPC10
                 End Try
             End If
         End If
+        DBAdapter.Dispose()
+        DBSet.Dispose()
     End Sub
     Private Sub chkAlarm_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAlarm.CheckedChanged
         ' The alarm setting is saved at once, so CheckAlarm's query, which filters on AlarmSet,
@@ -324,9 +334,9 @@ Public Class frmPC10
 #End Region
 #Region "Create ID"
     Private Sub createID()
-        ' The ID is the hash of the current time text, in hex. Two starts within the same second
-        ' give the same ID.
-        lblID.Text = DateTime.Now.ToString.GetHashCode.ToString("x")
+        ' The ID is the hash of the current time text and this PC's name, in hex. Starts on two
+        ' PCs within the same second get two IDs.
+        lblID.Text = (DateTime.Now.ToString & Me.Text).GetHashCode.ToString("x")
     End Sub
 #End Region 'id
 #Region "Masked Textbox"
