@@ -48,7 +48,6 @@ Public Class frmPC11
             txtDuration.Text = "0.00"
             txtCharge.Text = "0.00"
             txtPaid.Text = "0.00"
-            txtPCNote.Text = ""
             InsertInfo()
             booP11Active = True
             booP11Vacant = False
@@ -90,10 +89,14 @@ Public Class frmPC11
 
     Private Sub InsertInfo()
         DBCommand = New OleDb.OleDbCommand
-        DBCommand.CommandText = "Insert Into Internet (IntID,PCNo,ToDate,StartTime, EndTime, Duration,Charge,PCNote,Paid,Status,AlarmSet, AlarmTime,UserID) Values ('" & lblID.Text & "' , '" & Me.Text & "', '" & MainDate & "', '" & lblStart.Text & "', '', '" & txtDuration.Text & "', '" & txtCharge.Text & "', '" & txtPCNote.Text & "', '" & txtPaid.Text & "', '" & lblStatus.Text & "', '" & chkAlarm.CheckState & "', '" & dtpAlarm.Text & "','" & MDIMain.User.Text & "')"
+        DBCommand.CommandText = "Insert Into Internet (IntID,PCNo,ToDate,StartTime, EndTime, Duration,Charge,PCNote,Paid,Status,AlarmSet, AlarmTime,UserID) Values ('" & lblID.Text & "' , '" & Me.Text & "', '" & MainDate & "', '" & lblStart.Text & "', '', '" & txtDuration.Text & "', '" & txtCharge.Text & "', '" & Replace(txtPCNote.Text, "'", "''") & "', '" & txtPaid.Text & "', '" & lblStatus.Text & "', '" & chkAlarm.CheckState & "', '" & dtpAlarm.Text & "','" & MDIMain.User.Text & "')"
         OpenDBConn()
         DBCommand.Connection = DBConn
-        DBCommand.ExecuteNonQuery()
+        Try
+            DBCommand.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Error No:" & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+        End Try
         DBCommand.Dispose()
         CloseDBConn()
     End Sub
@@ -139,7 +142,7 @@ Public Class frmPC11
         lblEnd.Text = TimeOfDay
         mySec11 = mySec11 + 1
         txtDuration.Text = FormatNumber(mySec11 / 60, -1, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
-        txtCharge.Text = FormatCurrency(Val(txtDuration.Text) * xRate / 60, -1, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
+        txtCharge.Text = FormatCurrency(CDbl(txtDuration.Text) * xRate / 60, -1, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
         If chkAlarm.Checked = True Then CheckAlarm()
     End Sub
 
@@ -186,8 +189,9 @@ Public Class frmPC11
         Dim ipaddress As String = lblIPNo.Text
         Dim port As Integer = 63000
 
+        Dim TcpSvr As TcpClient = Nothing
         Try
-            Dim TcpSvr As New TcpClient(ipaddress, port)
+            TcpSvr = New TcpClient(ipaddress, port)
             Dim nwStream As NetworkStream = TcpSvr.GetStream
             Dim swSender As New StreamWriter(nwStream)
             swSender.WriteLine("###WARNING2###")
@@ -203,6 +207,9 @@ Public Class frmPC11
             swSender.Close()
             nwStream.Close()
         Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            If TcpSvr IsNot Nothing Then TcpSvr.Close()
         End Try
     End Sub
 
@@ -212,19 +219,23 @@ Public Class frmPC11
         OpenDBConn()
         DBAdapter.SelectCommand = New OleDb.OleDbCommand("Select * from Internet Where IntID ='" & lblID.Text & "' AND AlarmSet = True", DBConn)
         DBAdapter.Fill(DBSet)
+        DBAdapter.Dispose()
+        DBConn.Close()
         Dim i As Integer
         If DBSet.Tables(0).Rows.Count > 0 Then
-            If DBSet.Tables(0).Rows(i)(14) = TimeOfDay Then
+            If AlarmReached(DBSet.Tables(0).Rows(i)(14), lblStart.Text) Then
                 Try
                     StopUsage()
                     tmEnd.Enabled = False
                     trSendMessage = New Thread(AddressOf blockScreen)
+                    trSendMessage.IsBackground = True
                     trSendMessage.Start()
                 Catch ex As Exception
                     MsgBox(Err.Number)
                 End Try
             End If
         End If
+        DBSet.Dispose()
     End Sub
 
     Private Sub chkAlarm_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAlarm.CheckedChanged
@@ -232,7 +243,7 @@ Public Class frmPC11
     End Sub
 
     Private Sub createID()
-        lblID.Text = Date.Now.ToString.GetHashCode.ToString("x")
+        lblID.Text = (Date.Now.ToString & Me.Text).GetHashCode.ToString("x")
     End Sub
 
     Private Sub txtPaid_MaskInputRejected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles txtPaid.MaskInputRejected
