@@ -54,7 +54,6 @@ Public Class frmPC12
         txtDuration.Text = "0.00"
         txtCharge.Text = "0.00"
         txtPaid.Text = "0.00"
-        txtPCNote.Text = ""
         InsertInfo()
         booP12Active = True
         booP12Vacant = False
@@ -117,7 +116,11 @@ Public Class frmPC12
         DBCommand.Parameters.AddWithValue("?", MDIMain.User.Text)
         OpenDBConn()
         DBCommand.Connection = DBConn
-        DBCommand.ExecuteNonQuery()
+        Try
+            DBCommand.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Error No:" & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+        End Try
         DBCommand.Dispose()
         CloseDBConn()
     End Sub
@@ -180,7 +183,7 @@ Public Class frmPC12
         txtDuration.Text = FormatNumber(mySec12 / 60)
         ' xRate is a charge per 60 minutes. For example, 2.50 minutes at xRate 3 gives 0.125,
         ' which shows as 0.13 in the local currency format.
-        txtCharge.Text = FormatCurrency(Val(txtDuration.Text) * xRate / 60)
+        txtCharge.Text = FormatCurrency(CDbl(txtDuration.Text) * xRate / 60)
 
         If chkAlarm.Checked = True Then
             CheckAlarm()
@@ -238,8 +241,9 @@ Public Class frmPC12
     Public Sub blockScreen()
         Dim hostAdd As String = lblIPNo.Text
         Dim port As Integer = 63000
+        Dim server As TcpClient = Nothing
         Try
-            Dim server As New TcpClient(hostAdd, port)
+            server = New TcpClient(hostAdd, port)
             Dim ns As NetworkStream = server.GetStream()
             Dim sw As New StreamWriter(ns)
             sw.WriteLine("###WARNING2###")
@@ -253,7 +257,11 @@ Public Class frmPC12
             sw.Close()
             ns.Close()
         Catch exp As Exception
-
+            MsgBox(exp.Message)
+        Finally
+            If server IsNot Nothing Then
+                server.Close()
+            End If
         End Try
     End Sub
 
@@ -264,13 +272,14 @@ Public Class frmPC12
         dbAdapter.SelectCommand = New OleDbCommand("Select * from Internet Where IntID = ? AND AlarmSet = True", DBConn)
         dbAdapter.SelectCommand.Parameters.AddWithValue("?", lblID.Text)
         dbAdapter.Fill(dbSet)
+        DBConn.Close()
 
         Dim intCntrUser As Integer
 
         If dbSet.Tables(0).Rows.Count > 0 Then
-            ' intCntrUser stays 0, so only the first matched row is read. The check matches only
-            ' on a tick whose time equals the stored value exactly.
-            If dbSet.Tables(0).Rows(intCntrUser)(14) = TimeOfDay Then
+            ' intCntrUser stays 0, so only the first matched row is read. The check matches from
+            ' the first tick at or after the stored time.
+            If AlarmReached(dbSet.Tables(0).Rows(intCntrUser)(14), lblStart.Text) Then
                 Try
                     ' StopUsage writes the end record before the client is told to lock.
                     StopUsage()
@@ -278,6 +287,7 @@ Public Class frmPC12
                     ' blockScreen runs on its own thread, so the connect and reply wait do not
                     ' hold the form.
                     trSendMessage = New Thread(AddressOf blockScreen)
+                    trSendMessage.IsBackground = True
                     trSendMessage.Start()
                 Catch ex As Exception
                     MsgBox(Err.Number)
@@ -294,9 +304,9 @@ Public Class frmPC12
     End Sub
 
     Private Sub createID()
-        ' The session key is the hex hash of the current time's text. InsertInfo stores it as
-        ' IntID, and every later update and the alarm lookup find the row by it.
-        lblID.Text = DateTime.Now.ToString().GetHashCode().ToString("x")
+        ' The session key is the hex hash of the current time's text and this PC's name. InsertInfo
+        ' stores it as IntID, and every later update and the alarm lookup find the row by it.
+        lblID.Text = (DateTime.Now.ToString() & Me.Text).GetHashCode().ToString("x")
     End Sub
 
     Private Sub txtPaid_MaskInputRejected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles txtPaid.MaskInputRejected
