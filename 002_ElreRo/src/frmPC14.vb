@@ -52,8 +52,6 @@ Public Class frmPC14
         txtDuration.Text = "0.00"
         txtCharge.Text = "0.00"
         txtPaid.Text = "0.00"
-        ' The note is cleared here, so the new row always starts with an empty note.
-        txtPCNote.Text = ""
         ' StartTime is whatever tmStart last showed, up to a second old. tmStart stops only after
         ' this.
         Call InsertInfo()
@@ -120,7 +118,11 @@ Public Class frmPC14
 
         Call ModDBConn.OpenDBConn()
         DBCommand.Connection = DBConn
-        DBCommand.ExecuteNonQuery()
+        Try
+            DBCommand.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Error No:" & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+        End Try
         DBCommand.Dispose()
         Call ModDBConn.CloseDBConn()
     End Sub
@@ -189,7 +191,7 @@ Public Class frmPC14
         ' 1.50 minutes.
         txtDuration.Text = FormatNumber(CDbl(mySec14 / 60))
         ' xRate is per hour: 90 minutes at 3.00 gives 90 * 3.00 / 60 = 4.50.
-        txtCharge.Text = FormatCurrency((Val(txtDuration.Text) * xRate) / 60)
+        txtCharge.Text = FormatCurrency((CDbl(txtDuration.Text) * xRate) / 60)
         If chkAlarm.Checked = True Then
             Call CheckAlarm()
         End If
@@ -243,11 +245,12 @@ Public Class frmPC14
         Dim msgData As String
         ipA = lblIPNo.Text
         ' The client is sent one line and answers one line; only "###OK###" is reported. Any
-        ' failure, such as a missing IP, is swallowed with no message.
+        ' failure, such as a missing IP, shows its message.
         portP = 63000
 
+        Dim myConnection As TcpClient = Nothing
         Try
-            Dim myConnection As New TcpClient(ipA, portP)
+            myConnection = New TcpClient(ipA, portP)
             Dim ns As NetworkStream = myConnection.GetStream
             Dim sstreamW As New StreamWriter(ns)
             sstreamW.WriteLine("###WARNING2###")
@@ -261,7 +264,11 @@ Public Class frmPC14
             sstreamW.Close()
             ns.Close()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+        Finally
+            If myConnection IsNot Nothing Then
+                myConnection.Close()
+            End If
         End Try
     End Sub
 
@@ -274,13 +281,13 @@ Public Class frmPC14
         ' toggling the check box writes it through UpdateInfo.
         DBAdapter.SelectCommand = New OleDb.OleDbCommand("Select * from Internet Where IntID ='" & lblID.Text & "' AND AlarmSet = True", DBConn)
         DBAdapter.Fill(DBSet)
+        DBConn.Close()
 
         Dim i As Integer
         If DBSet.Tables(0).Rows.Count > 0 Then
-            ' i is never assigned, so this reads the first row. The stored time must equal
-            ' TimeOfDay to the second, and the tick runs once a second, so the test only passes
-            ' during that one second.
-            If DBSet.Tables(0).Rows(i).Item(14) = TimeOfDay Then
+            ' i is never assigned, so this reads the first row. The test passes from the
+            ' first tick at or after the stored time.
+            If AlarmReached(DBSet.Tables(0).Rows(i).Item(14), lblStart.Text) Then
                 Try
                     ' StopUsage stops tmEnd and writes the final row before the client is told to
                     ' lock.
@@ -289,6 +296,7 @@ Public Class frmPC14
                     ' blockScreen connects and waits for a reply, so it runs on its own thread to
                     ' keep the tick from blocking.
                     trSendMessage = New Thread(AddressOf blockScreen)
+                    trSendMessage.IsBackground = True
                     trSendMessage.Start()
                 Catch ex As Exception
                     MsgBox(Err.Number)
@@ -304,8 +312,8 @@ Public Class frmPC14
 
 
     Private Sub createID()
-        ' Two starts within the same second give the same string, and so the same ID.
-        lblID.Text = Date.Now.ToString.GetHashCode.ToString("x")
+        ' The string carries this PC's name, so starts on two PCs in the same second get two IDs.
+        lblID.Text = (Date.Now.ToString & Me.Text).GetHashCode.ToString("x")
     End Sub
 
     Private Sub txtPaid_MaskInputRejected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles txtPaid.MaskInputRejected
