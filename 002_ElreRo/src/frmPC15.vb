@@ -55,12 +55,11 @@ Public Class frmPC15
         createID()
         StatActive()
 
-        ' Fields are zeroed and the note is cleared before InsertInfo, so every new row starts at
-        ' zero with an empty note.
+        ' Fields are zeroed before InsertInfo, so every new row starts at zero with the entered
+        ' note.
         txtDuration.Text = "0.00"
         txtCharge.Text = "0.00"
         txtPaid.Text = "0.00"
-        txtPCNote.Text = ""
 
         InsertInfo()
 
@@ -137,7 +136,11 @@ Public Class frmPC15
 
         OpenDBConn()
         DBCommand.Connection = DBConn
-        DBCommand.ExecuteNonQuery()
+        Try
+            DBCommand.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Error No:" & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+        End Try
         DBCommand.Parameters.Clear()
         DBCommand.Dispose()
         CloseDBConn()
@@ -217,7 +220,7 @@ Public Class frmPC15
         txtDuration.Text = FormatNumber(mySec15 / 60, -1, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
         ' xRate is applied per hour. For example, 90 minutes at a rate of 3.00 gives 90 × 3.00 /
         ' 60 = 4.50. Minutes are read back from the displayed text with Val.
-        txtCharge.Text = FormatCurrency((Val(txtDuration.Text) * xRate) / 60, -1, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
+        txtCharge.Text = FormatCurrency((CDbl(txtDuration.Text) * xRate) / 60, -1, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
 
         If chkAlarm.Checked = True Then
             CheckAlarm()
@@ -276,9 +279,9 @@ Public Class frmPC15
         ' This port must match the one the client computer listens on.
         Dim PortNumber As Integer = 63000
 
-        ' Connect and read failures are swallowed. Only a "###OK###" reply shows a message.
+        ' Connect and read failures show their message, as does a "###OK###" reply.
+        Dim tcpClientTemp As TcpClient = Nothing
         Try
-            Dim tcpClientTemp As TcpClient
 
             tcpClientTemp = New TcpClient(tmpClientIP, PortNumber)
             Dim netstrmsTemp As NetworkStream = tcpClientTemp.GetStream()
@@ -301,7 +304,9 @@ Public Class frmPC15
             netstrmsTemp.Close()
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+        Finally
+            If tcpClientTemp IsNot Nothing Then tcpClientTemp.Close()
         End Try
     End Sub
 
@@ -316,11 +321,12 @@ Public Class frmPC15
         DBAdapter.SelectCommand = New OleDb.OleDbCommand("Select * from Internet Where IntID = ? AND AlarmSet = True", DBConn)
         DBAdapter.SelectCommand.Parameters.AddWithValue("@IntID", lblID.Text)
         DBAdapter.Fill(DBSet)
+        DBConn.Close()
 
         If DBSet.Tables(0).Rows.Count > 0 Then
-            ' The stored value must equal TimeOfDay exactly. This check runs once per second from
-            ' tmEnd, so the session stops only on a tick whose time matches it.
-            If DBSet.Tables(0).Rows(0)(14) = TimeOfDay Then
+            ' The stored time counts as reached from the first tick at or after it since Start.
+            ' This check runs once per second from tmEnd, so a late tick still ends the session.
+            If AlarmReached(DBSet.Tables(0).Rows(0)(14), lblStart.Text) Then
                 Try
                     StopUsage()
 
@@ -329,6 +335,7 @@ Public Class frmPC15
                     ' The lock is sent on its own thread so the blocking TCP connect and ReadLine
                     ' do not hold up the form.
                     trSendMessage = New Threading.Thread(AddressOf Me.blockScreen)
+                    trSendMessage.IsBackground = True
                     trSendMessage.Start()
                 Catch ex As Exception
                     MsgBox(Err.Number)
@@ -338,7 +345,6 @@ Public Class frmPC15
 
         DBAdapter.Dispose()
         DBSet.Dispose()
-        DBConn.Close()
     End Sub
 
     Private Sub chkAlarm_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAlarm.CheckedChanged
@@ -346,9 +352,9 @@ Public Class frmPC15
     End Sub
 
     Private Sub createID()
-        ' The ID is a hex hash of the current time text, so two starts within the same second get
-        ' the same ID.
-        lblID.Text = DateTime.Now.ToString.GetHashCode.ToString("x")
+        ' The ID is a hex hash of the current time text and this PC's name, so starts on two PCs
+        ' within the same second get two IDs.
+        lblID.Text = (DateTime.Now.ToString & Me.Text).GetHashCode.ToString("x")
     End Sub
 
     Private Sub txtPaid_MaskInputRejected(ByVal sender As Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles txtPaid.MaskInputRejected
