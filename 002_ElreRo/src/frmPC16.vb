@@ -34,7 +34,6 @@ Public Class frmPC16
         txtDuration.Text = "0.00"
         txtCharge.Text = "0.00"
         txtPaid.Text = "0.00"
-        txtPCNote.Text = ""
         ' This runs after the status and fields are reset, so the new row starts "Active" with
         ' zero duration, charge and paid. StartTime is the clock value shown at the click.
         Call InsertInfo()
@@ -77,7 +76,7 @@ Public Class frmPC16
         txtDuration.Text = FormatNumber(mySec16 / 60)
         ' Duration is in minutes and xRate is per hour. Example: 90 ticks give "1.50" minutes, and
         ' with xRate 3.00 the charge is 1.50 * 3.00 / 60 = 0.075.
-        txtCharge.Text = FormatCurrency((Val(txtDuration.Text) * xRate) / 60)
+        txtCharge.Text = FormatCurrency((CDbl(txtDuration.Text) * xRate) / 60)
         If chkAlarm.Checked Then
             Call CheckAlarm()
         End If
@@ -187,7 +186,11 @@ Public Class frmPC16
         DBCommand.Parameters.AddWithValue("?", MDIMain.User.Text)
         OpenDBConn()
         DBCommand.Connection = DBConn
-        DBCommand.ExecuteNonQuery()
+        Try
+            DBCommand.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Error No:" & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+        End Try
         DBCommand.Dispose()
         CloseDBConn()
     End Sub
@@ -249,21 +252,23 @@ Public Class frmPC16
         Dim HOST As String = lblIPNo.Text
         Dim PORT As Integer = 63000
         Try
-            Dim TcpClient As New TcpClient(HOST, PORT)
-            Dim ns As NetworkStream = TcpClient.GetStream()
-            Dim sw As New StreamWriter(ns)
-            sw.WriteLine("###WARNING2###")
-            sw.Flush()
-            Dim sr As New StreamReader(ns)
-            Dim okMessage As String = sr.ReadLine
-            ' The client answers with this line once the lock has run.
-            If okMessage = "###OK###" Then
-                MsgBox("Operation has been executed on client PC!", MsgBoxStyle.Information, "Executed")
-            End If
-            sr.Close()
-            sw.Close()
-            ns.Close()
+            Using TcpClient As New TcpClient(HOST, PORT)
+                Dim ns As NetworkStream = TcpClient.GetStream()
+                Dim sw As New StreamWriter(ns)
+                sw.WriteLine("###WARNING2###")
+                sw.Flush()
+                Dim sr As New StreamReader(ns)
+                Dim okMessage As String = sr.ReadLine
+                ' The client answers with this line once the lock has run.
+                If okMessage = "###OK###" Then
+                    MsgBox("Operation has been executed on client PC!", MsgBoxStyle.Information, "Executed")
+                End If
+                sr.Close()
+                sw.Close()
+                ns.Close()
+            End Using
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -275,19 +280,20 @@ Public Class frmPC16
         DBAdapter.SelectCommand = New OleDbCommand("Select * from Internet Where IntID = ? AND AlarmSet = True", DBConn)
         DBAdapter.SelectCommand.Parameters.AddWithValue("?", lblID.Text)
         DBAdapter.Fill(DBSet)
+        DBConn.Close()
         Dim i As Integer
         If DBSet.Tables(0).Rows.Count > 0 Then
             ' The stop time is read from the saved row, column 14, not from dtpAlarm, so a changed
-            ' time takes effect only after UpdateInfo stores it. The match is exact to the second,
-            ' so it fires only if a tick lands on that second. i is never assigned, so the first
-            ' row is used.
-            If DBSet.Tables(0).Rows(i).Item(14) = TimeOfDay Then
+            ' time takes effect only after UpdateInfo stores it. It fires on the first tick at or
+            ' after that time. i is never assigned, so the first row is used.
+            If AlarmReached(DBSet.Tables(0).Rows(i).Item(14), lblStart.Text) Then
                 Try
                     StopUsage()
                     tmEnd.Enabled = False
                     ' The TCP connect and ReadLine block, so the lock message is sent off the UI
-                    ' thread. Any network error is caught and dropped without a message.
+                    ' thread. Any network error is caught and reported in a message.
                     trSendMessage = New Thread(AddressOf blockScreen)
+                    trSendMessage.IsBackground = True
                     trSendMessage.Start()
                 Catch ex As Exception
                     MsgBox(Err.Number)
