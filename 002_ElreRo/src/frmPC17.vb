@@ -54,7 +54,6 @@ Public Class frmPC17
         txtDuration.Text = "0.00"
         txtCharge.Text = "0.00"
         txtPaid.Text = "0.00"
-        txtPCNote.Text = ""
         Call InsertInfo()
         booP17Active = True
         booP17Vacant = False
@@ -116,7 +115,11 @@ Public Class frmPC17
         DBCommand.Parameters.AddWithValue("@UserID", MDIMain.User.Text)
         OpenDBConn()
         DBCommand.Connection = DBConn
-        DBCommand.ExecuteNonQuery()
+        Try
+            DBCommand.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Error No:" & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+        End Try
         DBCommand.Dispose()
         CloseDBConn()
     End Sub
@@ -182,7 +185,7 @@ Public Class frmPC17
         txtDuration.Text = FormatNumber((mySec17 / 60), -1)
         ' The charge uses the rounded duration text: minutes × xRate / 60, so xRate is per hour.
         ' For example, 90 s gives 1.50 min, and at xRate 120 the charge is 3.00.
-        txtCharge.Text = FormatCurrency((Val(txtDuration.Text) * xRate) / 60, -1)
+        txtCharge.Text = FormatCurrency((CDbl(txtDuration.Text) * xRate) / 60, -1)
         If chkAlarm.Checked = True Then
             Call CheckAlarm()
         End If
@@ -235,23 +238,25 @@ Public Class frmPC17
         Dim port As Int32 = 63000
         Try
             'create tcp connection
-            Dim clientSocket As New System.Net.Sockets.TcpClient(strIPNo, port)
-            Dim networkStream As NetworkStream = clientSocket.GetStream()
-            Dim myStreamWriter As New StreamWriter(networkStream)
-            ' The exchange is one line out and one line back on port 63000. Any error, including
-            ' no listener, ends the thread with no message.
-            myStreamWriter.WriteLine("###WARNING2###")
-            myStreamWriter.Flush()
+            Using clientSocket As New System.Net.Sockets.TcpClient(strIPNo, port)
+                Dim networkStream As NetworkStream = clientSocket.GetStream()
+                Dim myStreamWriter As New StreamWriter(networkStream)
+                ' The exchange is one line out and one line back on port 63000. Any error, including
+                ' no listener, ends the thread with its message.
+                myStreamWriter.WriteLine("###WARNING2###")
+                myStreamWriter.Flush()
 
-            Dim myStreamReader As New StreamReader(networkStream)
-            Dim msg As String = myStreamReader.ReadLine
-            If msg = "###OK###" Then
-                MsgBox("Operation has been executed on client PC!", MsgBoxStyle.Information, "Executed")
-            End If
-            myStreamReader.Close()
-            myStreamWriter.Close()
-            networkStream.Close() 'end tcp connection
+                Dim myStreamReader As New StreamReader(networkStream)
+                Dim msg As String = myStreamReader.ReadLine
+                If msg = "###OK###" Then
+                    MsgBox("Operation has been executed on client PC!", MsgBoxStyle.Information, "Executed")
+                End If
+                myStreamReader.Close()
+                myStreamWriter.Close()
+                networkStream.Close() 'end tcp connection
+            End Using
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -266,21 +271,24 @@ Public Class frmPC17
         DBAdapter.SelectCommand.Parameters.AddWithValue("@IntID", lblID.Text)
 
         DBAdapter.Fill(DBSet)
+        DBConn.Close()
+
         If DBSet.Tables(0).Rows.Count > 0 Then
             x = DBSet.Tables(0).Rows.Count
             For i = 0 To x - 1
 
                 ' Column 14 is read by position from Select *, so reordering the Internet table's
                 ' columns changes what is compared. The check runs once per tmEnd tick (every 1000
-                ' ms), and the stop fires when that stored time equals the current time to the
-                ' second.
-                If DBSet.Tables(0).Rows(i).Item(14) = TimeOfDay Then
+                ' ms), and the stop fires on the first tick at or after that stored
+                ' time.
+                If AlarmReached(DBSet.Tables(0).Rows(i).Item(14), lblStart.Text) Then
                     Try
                         Call StopUsage()
                         tmEnd.Enabled = False
                         ' blockScreen runs on its own thread so the TCP connect and the wait for
                         ' the client's reply do not hold up the form.
                         trSendMessage = New Thread(AddressOf blockScreen)
+                        trSendMessage.IsBackground = True
                         trSendMessage.Start()
                     Catch ex As Exception
                         MsgBox(Err.Number)
@@ -298,9 +306,9 @@ Public Class frmPC17
     End Sub
 
     Private Sub createID()
-        ' This is the hex hash of the current time text, so two starts within the same second get
-        ' the same ID.
-        Me.lblID.Text = DateTime.Now.ToString.GetHashCode.ToString("x")
+        ' This is the hex hash of the current time text and this PC's name, so starts on two PCs
+        ' within the same second get two IDs.
+        Me.lblID.Text = (DateTime.Now.ToString & Me.Text).GetHashCode.ToString("x")
     End Sub
 
     Private Sub txtPaid_MaskInputRejected(ByVal sender As Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles txtPaid.MaskInputRejected
