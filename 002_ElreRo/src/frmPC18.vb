@@ -60,9 +60,8 @@ Public Class frmPC18
             txtDuration.Text = "0.00"
             txtCharge.Text = "0.00"
             txtPaid.Text = "0.00"
-            ' Fields are zeroed and the note emptied before the insert, so a new row starts at
-            ' zero with no note.
-            txtPCNote.Text = ""
+            ' Fields are zeroed before the insert, so a new row starts at zero with the entered
+            ' note.
             InsertInfo()
 
             'Update booleans
@@ -149,7 +148,11 @@ Public Class frmPC18
         End With
         OpenDBConn()
         DBCommand.Connection = DBConn
-        DBCommand.ExecuteNonQuery()
+        Try
+            DBCommand.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Error No:" & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+        End Try
         DBCommand.Dispose()
         CloseDBConn()
     End Sub
@@ -253,7 +256,7 @@ Public Class frmPC18
         txtDuration.Text = FormatNumber(mySec18 / 60, , , , )
         ' xRate is divided by 60 against minutes, so it is a per-hour rate: 90 ticks give 1.50
         ' minutes, and at an xRate of 3.00 the charge is 1.50 × 3 / 60 = 0.075.
-        txtCharge.Text = FormatCurrency(Val(txtDuration.Text) * xRate / 60, , , , )
+        txtCharge.Text = FormatCurrency(CDbl(txtDuration.Text) * xRate / 60, , , , )
 
         'Call check alarm
         If chkAlarm.Checked = True Then
@@ -331,7 +334,7 @@ Public Class frmPC18
 
         Dim strClientMessage As String
 
-        ' Any error while connecting, sending or reading is caught and ends the attempt with no
+        ' Any error while connecting, sending or reading is caught and ends the attempt with its
         ' message.
         Try
             'Declare TCP client object
@@ -360,7 +363,11 @@ Public Class frmPC18
             sendStreamWriter.Close()
             networkStream.Close()
         Catch expn As Exception
-
+            MsgBox(expn.Message)
+        Finally
+            If clientSocket IsNot Nothing Then
+                clientSocket.Close()
+            End If
         End Try
     End Sub
 
@@ -377,17 +384,19 @@ Public Class frmPC18
         Dim myRow As Integer
         'When a row is found, execute this procedure
         DBAdapter.Fill(DBSet)
+        DBConn.Close()
         ' myRow is never set, so only the first matching row is checked.
         If DBSet.Tables(0).Rows.Count > 0 Then
             ' Column 14 is read by position, so the column order of Internet must not change. The
-            ' stop fires only on a tick whose time equals the stored alarm time to the second.
-            If DBSet.Tables(0).Rows(myRow).Item(14) = TimeOfDay Then
+            ' stop fires on the first tick at or after the stored alarm time.
+            If AlarmReached(DBSet.Tables(0).Rows(myRow).Item(14), lblStart.Text) Then
                 Try
                     StopUsage()
                     tmEnd.Enabled = False
                     ' The socket work runs on its own thread so connecting and waiting for the
                     ' reply do not freeze the form.
                     trSendMessage = New Thread(AddressOf Me.blockScreen)
+                    trSendMessage.IsBackground = True
                     trSendMessage.Start()
                 Catch ex As Exception
                     MsgBox(Err.Number)
@@ -406,9 +415,9 @@ Public Class frmPC18
     End Sub
 
     Private Sub createID()
-        ' Now.ToString has one-second resolution, so two starts within the same second get the
-        ' same ID.
-        lblID.Text = System.DateTime.Now.ToString.GetHashCode.ToString("x")
+        ' Now.ToString has one-second resolution, so this PC's name is joined to it, and starts
+        ' on two PCs within the same second get two IDs.
+        lblID.Text = (System.DateTime.Now.ToString & Me.Text).GetHashCode.ToString("x")
     End Sub
 
     Private Sub txtPaid_MaskInputRejected( _
