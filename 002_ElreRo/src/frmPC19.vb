@@ -56,13 +56,12 @@ Public Class frmPC19
         Else
             ' The order matters. createID must run before InsertInfo because IntID is read from
             ' lblID. StatActive must run first so the row is stored with Status "Active". The
-            ' zeroed fields and empty note are what the new row starts with.
+            ' zeroed fields and the entered note are what the new row starts with.
             createID()
             StatActive()
             txtDuration.Text = "0.00"
             txtCharge.Text = "0.00"
             txtPaid.Text = "0.00"
-            txtPCNote.Text = ""
 
             InsertInfo()
             booP19Active = True
@@ -133,7 +132,11 @@ Public Class frmPC19
         DBCommand.Parameters.AddWithValue("@UserID", MDIMain.User.Text)
         OpenDBConn()
         DBCommand.Connection = DBConn
-        DBCommand.ExecuteNonQuery()
+        Try
+            DBCommand.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Error No:" & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+        End Try
         DBCommand.Parameters.Clear()
         DBCommand.Dispose()
         CloseDBConn()
@@ -206,7 +209,7 @@ Public Class frmPC19
         mySec19 += 1
         minutes = CDbl(mySec19) / 60
         txtDuration.Text = FormatNumber(minutes)
-        txtCharge.Text = FormatCurrency(Val(txtDuration.Text) * xRate / 60)
+        txtCharge.Text = FormatCurrency(CDbl(txtDuration.Text) * xRate / 60)
         If chkAlarm.Checked = True Then
             CheckAlarm()
         End If
@@ -263,18 +266,19 @@ Public Class frmPC19
     End Sub
 
     ''' <summary>
-    ''' Sends one line to port 63000 and waits for one reply line. Every exception is swallowed, so
-    ''' an unreachable client shows nothing.
+    ''' Sends one line to port 63000 and waits for one reply line. Every exception shows its message,
+    ''' so an unreachable client is reported.
     ''' </summary>
     Sub blockScreen()
         Dim PCIP As String
         Dim port As Integer
         Dim from As String
+        Dim client As TcpClient = Nothing
         PCIP = lblIPNo.Text
         port = 63000
 
         Try
-            Dim client As New TcpClient(PCIP, port)
+            client = New TcpClient(PCIP, port)
             Dim ns As NetworkStream = client.GetStream
             Dim myWrite As New IO.StreamWriter(ns)
             myWrite.WriteLine("###WARNING2###")
@@ -288,11 +292,16 @@ Public Class frmPC19
             myWrite.Close()
             ns.Close()
         Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            If client IsNot Nothing Then
+                client.Close()
+            End If
         End Try
     End Sub
     ''' <summary>
-    ''' The row is found only while AlarmSet is stored as set. The stop fires only when column 14
-    ''' equals the current time of day, checked once per tick.
+    ''' The row is found only while AlarmSet is stored as set. The stop fires on the first tick
+    ''' at or after the time in column 14, counted from the session's start.
     ''' </summary>
     Private Sub CheckAlarm()
         Dim i As Integer
@@ -302,14 +311,16 @@ Public Class frmPC19
         DBAdapter.SelectCommand = New OleDb.OleDbCommand("Select * from Internet Where IntID = ? AND AlarmSet = True", DBConn)
         DBAdapter.SelectCommand.Parameters.AddWithValue("@IntID", lblID.Text)
         DBAdapter.Fill(DBSet)
+        DBConn.Close()
         If DBSet.Tables(0).Rows.Count > 0 Then
-            If DBSet.Tables(0).Rows(i).Item(14) = TimeOfDay Then
+            If AlarmReached(DBSet.Tables(0).Rows(i).Item(14), lblStart.Text) Then
                 Try
                     StopUsage()
                     tmEnd.Enabled = False
                     ' blockScreen runs on its own thread so the connect and read do not block the
                     ' form.
                     trSendMessage = New Thread(AddressOf Me.blockScreen)
+                    trSendMessage.IsBackground = True
                     trSendMessage.Start()
                 Catch ex As Exception
                     MsgBox(Err.Number)
@@ -319,7 +330,6 @@ Public Class frmPC19
         DBRow = Nothing
         DBAdapter.Dispose()
         DBSet.Dispose()
-        DBConn.Close()
     End Sub
 
     ''' <summary>
@@ -331,11 +341,11 @@ Public Class frmPC19
     End Sub
 
     ''' <summary>
-    ''' DateTime.Now.ToString has one-second resolution, so two starts within the same second yield
-    ''' the same ID.
+    ''' DateTime.Now.ToString has one-second resolution, so this PC's name is joined to it, and
+    ''' starts on two PCs within the same second yield two IDs.
     ''' </summary>
     Private Sub createID()
-        lblID.Text = DateTime.Now.ToString.GetHashCode.ToString("x")
+        lblID.Text = (DateTime.Now.ToString & Me.Text).GetHashCode.ToString("x")
     End Sub
 
 
