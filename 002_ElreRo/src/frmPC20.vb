@@ -57,7 +57,6 @@ Public Class frmPC20
             txtDuration.Text = "0.00"
             txtCharge.Text = "0.00"
             txtPaid.Text = "0.00"
-            txtPCNote.Text = ""
 
             InsertInfo()
 
@@ -142,7 +141,11 @@ Public Class frmPC20
 
         Call OpenDBConn()
         DBCommand.Connection = DBConn
-        DBCommand.ExecuteNonQuery()
+        Try
+            DBCommand.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Error No:" & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+        End Try
         DBCommand.Dispose()
         Call CloseDBConn()
     End Sub
@@ -222,7 +225,7 @@ Public Class frmPC20
         txtDuration.Text = FormatNumber(mySec20 / 60)
         ' Charge is taken from the displayed, rounded duration text, so xRate is per hour: 1.50
         ' minutes at a rate of 60 gives 1.50.
-        txtCharge.Text = FormatCurrency(Val(txtDuration.Text) * xRate / 60)
+        txtCharge.Text = FormatCurrency(CDbl(txtDuration.Text) * xRate / 60)
 
         If chkAlarm.Checked = True Then
             Call CheckAlarm()
@@ -280,29 +283,30 @@ Public Class frmPC20
     End Sub
 
     ''' <summary>
-    ''' Sends one line to port 63000 and waits for one reply line. Any failure is swallowed without
-    ''' a message.
+    ''' Sends one line to port 63000 and waits for one reply line. Any failure shows its message.
     ''' </summary>
     Public Sub blockScreen()
         Dim strServer As String = lblIPNo.Text
         Dim intPort As Integer = 63000
 
         Try
-            Dim theTcpClient As New TcpClient(strServer, intPort)
-            Dim theNetworkStream As NetworkStream = theTcpClient.GetStream()
-            Dim theStreamWriter As New StreamWriter(theNetworkStream)
-            theStreamWriter.WriteLine("###WARNING2###")
-            theStreamWriter.Flush()
-            Dim theStreamReader As New StreamReader(theNetworkStream)
-            Dim response As String = theStreamReader.ReadLine()
-            If response = "###OK###" Then
-                MsgBox("Operation has been executed on client PC!", MsgBoxStyle.Information, "Executed")
-            End If
-            theStreamReader.Close()
-            theStreamWriter.Close()
-            theNetworkStream.Close()
+            Using theTcpClient As New TcpClient(strServer, intPort)
+                Dim theNetworkStream As NetworkStream = theTcpClient.GetStream()
+                Dim theStreamWriter As New StreamWriter(theNetworkStream)
+                theStreamWriter.WriteLine("###WARNING2###")
+                theStreamWriter.Flush()
+                Dim theStreamReader As New StreamReader(theNetworkStream)
+                Dim response As String = theStreamReader.ReadLine()
+                If response = "###OK###" Then
+                    MsgBox("Operation has been executed on client PC!", MsgBoxStyle.Information, "Executed")
+                End If
+                theStreamReader.Close()
+                theStreamWriter.Close()
+                theNetworkStream.Close()
+            End Using
 
         Catch exp As Exception
+            MsgBox(exp.Message)
         End Try
 
     End Sub
@@ -317,14 +321,15 @@ Public Class frmPC20
         DBAdapter.SelectCommand = New OleDb.OleDbCommand("Select * from Internet Where IntID = ? AND AlarmSet = True", DBConn)
         DBAdapter.SelectCommand.Parameters.AddWithValue("?", lblID.Text)
         DBAdapter.Fill(DBSet)
+        DBConn.Close()
 
         Dim i As Integer
 
         If DBSet.Tables(0).Rows.Count > 0 Then
             ' Reads the alarm time by column position 14 of "Select *", so it depends on the
-            ' Internet table's column order. The match needs the exact second, and tmEnd ticks
-            ' about once a second.
-            If DBSet.Tables(0).Rows(i).Item(14) = TimeOfDay Then
+            ' Internet table's column order. The alarm fires on the first tick at or after the
+            ' alarm time.
+            If AlarmReached(DBSet.Tables(0).Rows(i).Item(14), lblStart.Text) Then
                 Try
                     Call StopUsage()
                     tmEnd.Enabled = False
@@ -332,6 +337,7 @@ Public Class frmPC20
                     ' The TCP send runs on its own thread so that connecting and waiting for the
                     ' client's reply do not freeze the form.
                     trSendMessage = New Thread(AddressOf blockScreen)
+                    trSendMessage.IsBackground = True
                     trSendMessage.Start()
 
                 Catch ex As Exception
@@ -350,8 +356,8 @@ Public Class frmPC20
     End Sub
 
     Private Sub createID()
-        ' Two starts within the same second give the same ID.
-        lblID.Text = DateTime.Now.ToString().GetHashCode().ToString("x")
+        ' This PC's name is joined, so starts on two PCs within the same second get two IDs.
+        lblID.Text = (DateTime.Now.ToString() & Me.Text).GetHashCode().ToString("x")
     End Sub
 
     Private Sub txtPaid_MaskInputRejected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles txtPaid.MaskInputRejected
