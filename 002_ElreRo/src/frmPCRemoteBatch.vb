@@ -7,6 +7,8 @@ Public Class frmPCRemoteBatch
 
     Dim trSendMessage As Thread
 
+    Private Delegate Function TargetListGetter() As Object()
+
     ''' <summary>
     ''' Sends the checked command to each machine in lstIPTo, one at a time, and runs on the thread
     ''' started by the Execute button.
@@ -27,9 +29,12 @@ Public Class frmPCRemoteBatch
         Dim i As Integer
 
         Dim ip As String
+        Dim targets() As Object = GetTargetList()
 
-        For i = 0 To lstIPTo.Items.Count - 1
-            ip = lstIPTo.Items(i) & ""
+        For i = 0 To targets.Length - 1
+            ip = targets(i) & ""
+            stm = Nothing
+            tcpClntSocket = Nothing
             ' A failure on one machine shows its message and the loop moves on to the next.
             Try
                 tcpClntSocket = New TcpClient(ip, port)
@@ -75,11 +80,23 @@ Public Class frmPCRemoteBatch
 
             Catch ex As Exception
                 MsgBox(ex.Message)
+            Finally
+                If stm IsNot Nothing Then stm.Close()
+                If tcpClntSocket IsNot Nothing Then tcpClntSocket.Close()
             End Try
         Next
 
 
     End Sub
+
+    Private Function GetTargetList() As Object()
+        If lstIPTo.InvokeRequired Then
+            Return CType(lstIPTo.Invoke(New TargetListGetter(AddressOf GetTargetList)), Object())
+        End If
+        Dim items(lstIPTo.Items.Count - 1) As Object
+        lstIPTo.Items.CopyTo(items, 0)
+        Return items
+    End Function
 
     Public Sub LoadList()
         OpenDBConn()
@@ -283,6 +300,7 @@ Public Class frmPCRemoteBatch
     Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExecute.Click
         ' Each click starts a new thread, so a second click sends the commands again.
         trSendMessage = New Thread(AddressOf SendMessage)
+        trSendMessage.IsBackground = True
         trSendMessage.Start()
     End Sub
 
