@@ -112,6 +112,9 @@ Public Class frmRepBill
             End If
         Else
             MsgBox("Access to delete denied! Consult system administrator.", vbCritical)
+            DBAdapter.Dispose()
+            DBSet.Dispose()
+            DBConn.Close()
             Exit Sub
         End If
         DBRow = Nothing
@@ -158,6 +161,9 @@ Public Class frmRepBill
             frmRepSum.ShowDialog()
         Else
             MsgBox("No record found on " & dtpSort.Text, vbInformation)
+            DBAdapter.Dispose()
+            DBSet.Dispose()
+            DBConn.Close()
             Exit Sub
         End If
         DBAdapter.Dispose()
@@ -176,6 +182,8 @@ Public Class frmRepBill
             Loop
         Catch ex As Exception
             MsgBox("Error No: " & Err.Number & vbNewLine & Err.Description, vbCritical)
+            If DBRead IsNot Nothing Then DBRead.Close()
+            CloseDBConn()
             Exit Sub
         End Try
         DBRead.Close()
