@@ -124,6 +124,9 @@ Public Class frmRepCollection
             End If
         Else
             MsgBox("Access to delete denied! Consult system administrator.", MsgBoxStyle.Critical)
+            DBAdapter.Dispose()
+            DBSet.Dispose()
+            DBConn.Close()
             Exit Sub
         End If
 
@@ -184,6 +187,9 @@ Public Class frmRepCollection
             frmRepSum.ShowDialog()
         Else
             MsgBox("No record found on " & Me.dtpSort.Text, MsgBoxStyle.Information)
+            DBAdapter.Dispose()
+            DBSet.Dispose()
+            DBConn.Close()
             Exit Sub
         End If
         DBAdapter.Dispose()
@@ -204,6 +210,8 @@ Public Class frmRepCollection
             End While
         Catch ex As Exception
             MsgBox("Error No: " & Err.Number & vbNewLine & Err.Description, MsgBoxStyle.Critical)
+            If DBRead IsNot Nothing Then DBRead.Close()
+            CloseDBConn()
             Exit Sub
         End Try
         DBRead.Close()
