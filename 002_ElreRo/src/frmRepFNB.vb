@@ -117,6 +117,9 @@ Public Class frmRepFNB
             End If
         Else
             MsgBox("Access to delete denied! Consult system administrator.", vbCritical)
+            DBAdapter.Dispose()
+            DBSet.Dispose()
+            DBConn.Close()
             Exit Sub
         End If
         DBRow = Nothing
@@ -171,6 +174,9 @@ Public Class frmRepFNB
             frmRepSum.ShowDialog()
         Else
             MsgBox("No record found on " & dtpSort.Text, vbInformation)
+            DBAdapter.Dispose()
+            DBSet.Dispose()
+            DBConn.Close()
             Exit Sub
         End If
         DBAdapter.Dispose()
@@ -186,10 +192,12 @@ Public Class frmRepFNB
             DBCommand = New System.Data.OleDb.OleDbCommand("Select SUM (Air) + SUM (Gula) + SUM (Lain)  From FNB", DBConn)
             DBRead = DBCommand.ExecuteReader()
             While DBRead.Read()
-                frmRepSum.lblSum1.Text = DBRead.Item(0)
+                frmRepSum.lblSum1.Text = DBRead.Item(0) & ""
             End While
         Catch ex As Exception
             MsgBox("Error No: " & Err.Number & vbNewLine & Err.Description, vbCritical)
+            If DBRead IsNot Nothing Then DBRead.Close()
+            CloseDBConn()
             Exit Sub
         End Try
         DBRead.Close()
