@@ -139,6 +139,7 @@ Public Class frmRepInternet
                 Next
             End If
         Catch ex As Exception
+            MsgBox("Error No: " & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
         End Try
         ' This cleanup runs after the Try, so the connection is closed whether or not the query
         ' succeeded.
@@ -180,6 +181,9 @@ Public Class frmRepInternet
             End If
         Else
             MsgBox("Access to delete denied! Consult system administrator.", MsgBoxStyle.Critical)
+            DBAdapter.Dispose()
+            DBSet.Dispose()
+            DBConn.Close()
             Exit Sub
         End If
         DBRow = Nothing
@@ -227,7 +231,8 @@ Public Class frmRepInternet
             FillList()
             MsgBox("Information has been deleted.", MsgBoxStyle.OkOnly)
         Catch ex As Exception
-
+            MsgBox("Error No: " & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+            CloseDBConn()
         End Try
     End Sub
 
@@ -277,6 +282,8 @@ Public Class frmRepInternet
             End While
         Catch ex As Exception
             MsgBox("Error No: " & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+            If Not DBRead Is Nothing Then DBRead.Close()
+            CloseDBConn()
             Exit Sub
         End Try
 
