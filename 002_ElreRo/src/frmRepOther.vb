@@ -118,6 +118,9 @@ Public Class frmRepOther
         Else
             MsgBox("Access to delete denied! Consult system administrator.", _
                    MsgBoxStyle.Critical)
+            DBAdapter.Dispose()
+            DBSet.Dispose()
+            DBConn.Close()
             Exit Sub
         End If
         DBRow = Nothing
@@ -167,6 +170,9 @@ Public Class frmRepOther
             frmRepSum.ShowDialog()
         Else
             MsgBox("No record found on " & dtpSort.Text, MsgBoxStyle.Information)
+            DBAdapter.Dispose()
+            DBSet.Dispose()
+            DBConn.Close()
             Exit Sub
         End If
         DBAdapter.Dispose()
@@ -186,6 +192,8 @@ Public Class frmRepOther
         Catch ex As Exception
             MsgBox("Error No: " & Err.Number & vbNewLine & Err.Description, _
                    MsgBoxStyle.Critical)
+            If DBRead IsNot Nothing Then DBRead.Close()
+            CloseDBConn()
             Exit Sub
         End Try
         DBRead.Close()
