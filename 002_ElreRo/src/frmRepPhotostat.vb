@@ -155,6 +155,9 @@ Public Class frmRepPhotostat
             End If
         Else
             MsgBox("Access to delete denied! Consult system administrator.", MsgBoxStyle.Critical)
+            DBAdapter.Dispose()
+            DBSet.Dispose()
+            DBConn.Close()
             Exit Sub
         End If
         DBRow = Nothing
@@ -184,6 +187,9 @@ Public Class frmRepPhotostat
             frmRepSum.ShowDialog()
         Else
             MsgBox("No record found on " & dtpSort.Text, MsgBoxStyle.Information)
+            DBAdapter.Dispose()
+            DBSet.Dispose()
+            DBConn.Close()
             Exit Sub
         End If
         DBAdapter.Dispose()
@@ -201,6 +207,9 @@ Public Class frmRepPhotostat
             End While
         Catch ex As Exception
             MsgBox("Error No: " & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+            If Not DBRead Is Nothing Then DBRead.Close()
+            If Not DBCommand Is Nothing Then DBCommand.Dispose()
+            CloseDBConn()
             Exit Sub
         End Try
         DBRead.Close()
