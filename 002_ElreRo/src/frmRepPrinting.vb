@@ -122,6 +122,9 @@ Public Class frmRepPrinting
             End If
         Else
             MsgBox("Access to delete denied! Consult system administrator.", MsgBoxStyle.Critical)
+            DBAdapter.Dispose()
+            DBSet.Dispose()
+            DBConn.Close()
             Exit Sub
         End If
         DBRow = Nothing
@@ -173,6 +176,9 @@ Public Class frmRepPrinting
             frmRepSum.ShowDialog()
         Else
             MsgBox("No record found on " & dtpSort.Text, MsgBoxStyle.Information)
+            DBAdapter.Dispose()
+            DBSet.Dispose()
+            DBConn.Close()
             Exit Sub
         End If
         DBAdapter.Dispose()
@@ -193,11 +199,11 @@ Public Class frmRepPrinting
         Catch ex As Exception
             MsgBox("Error No: " & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
             Exit Sub
+        Finally
+            If DBRead IsNot Nothing Then DBRead.Close()
+            DBCommand.Dispose()
+            CloseDBConn()
         End Try
-
-        DBRead.Close()
-        DBCommand.Dispose()
-        CloseDBConn()
     End Sub
 
     ''' <summary>
