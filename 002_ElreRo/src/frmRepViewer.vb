@@ -57,262 +57,307 @@ Public Class frmRepViewer
     ''' close, so the report keeps its rows afterwards.
     ''' </summary>
     Private Sub LoadReportBill()
+        If rep IsNot Nothing Then rep.Close()
         rep = New repBill
         OpenDBConn()
-        Dim da As OleDbDataAdapter
-        Dim ds As New DataSet
-        Dim strQuery As String
-        strQuery = "Select * From Bill"
-        da = New OleDbDataAdapter(strQuery, DBConn)
-        ' SetDataSource binds tables by name, so this name must match the table in repBill.rpt.
-        ' The same rule holds in the other loaders, including "dsUser" for the user report.
-        da.Fill(ds, "Bill")
-        ' The layout is read from the Reports folder under the executable's folder, so each .rpt
-        ' file must ship there.
-        rep.Load(Application.StartupPath & "\Reports\repBill.rpt")
-        rep.SetDataSource(ds)
-        repViewer.ReportSource = rep
-
-        CloseDBConn()
+        Try
+            Dim da As OleDbDataAdapter
+            Dim ds As New DataSet
+            Dim strQuery As String
+            strQuery = "Select * From Bill"
+            da = New OleDbDataAdapter(strQuery, DBConn)
+            ' SetDataSource binds tables by name, so this name must match the table in repBill.rpt.
+            ' The same rule holds in the other loaders, including "dsUser" for the user report.
+            da.Fill(ds, "Bill")
+            ' The layout is read from the Reports folder under the executable's folder, so each .rpt
+            ' file must ship there.
+            rep.Load(Application.StartupPath & "\Reports\repBill.rpt")
+            rep.SetDataSource(ds)
+            repViewer.ReportSource = rep
+        Finally
+            CloseDBConn()
+        End Try
     End Sub
 
     Private Sub LoadReportBillByDate()
+        If rep IsNot Nothing Then rep.Close()
         rep = New repBill
         OpenDBConn()
-        Dim da As OleDbDataAdapter
-        Dim ds As New DataSet
-        Dim strQuery As String
-        ' DateValue drops the time part, so a record matches at any time on the chosen day.
-        strQuery = "Select * From Bill Where DateValue(PayDate) = ?"
-        da = New OleDbDataAdapter(strQuery, DBConn)
-        ' OleDb binds "?" placeholders by position, and the name "@date" is ignored. The value is
-        ' the picker's short-date text in the current culture, which the database must read as the
-        ' same date.
-        da.SelectCommand.Parameters.AddWithValue("@date", dtpDate.Text)
-        da.Fill(ds, "Bill")
-        rep.Load(Application.StartupPath & "\Reports\repBill.rpt")
-        rep.SetDataSource(ds)
-        repViewer.ReportSource = rep
-
-        CloseDBConn()
+        Try
+            Dim da As OleDbDataAdapter
+            Dim ds As New DataSet
+            Dim strQuery As String
+            ' DateValue drops the time part, so a record matches at any time on the chosen day.
+            strQuery = "Select * From Bill Where DateValue(PayDate) = ?"
+            da = New OleDbDataAdapter(strQuery, DBConn)
+            ' OleDb binds "?" placeholders by position, and the name "@date" is ignored. The value is
+            ' the picker's short-date text in the current culture, which the database must read as the
+            ' same date.
+            da.SelectCommand.Parameters.AddWithValue("@date", dtpDate.Text)
+            da.Fill(ds, "Bill")
+            rep.Load(Application.StartupPath & "\Reports\repBill.rpt")
+            rep.SetDataSource(ds)
+            repViewer.ReportSource = rep
+        Finally
+            CloseDBConn()
+        End Try
     End Sub
 
     Private Sub LoadReportInternet()
+        If rep IsNot Nothing Then rep.Close()
         rep = New repInternet
         OpenDBConn()
-        Dim da As OleDbDataAdapter
-        Dim ds As New DataSet
-        Dim strQuery As String
-        strQuery = "Select * From Internet"
-        da = New OleDbDataAdapter(strQuery, DBConn)
-        da.Fill(ds, "Internet")
-        rep.Load(Application.StartupPath & "\Reports\repInternet.rpt")
-        rep.SetDataSource(ds)
-        repViewer.ReportSource = rep
-
-        CloseDBConn()
+        Try
+            Dim da As OleDbDataAdapter
+            Dim ds As New DataSet
+            Dim strQuery As String
+            strQuery = "Select * From Internet"
+            da = New OleDbDataAdapter(strQuery, DBConn)
+            da.Fill(ds, "Internet")
+            rep.Load(Application.StartupPath & "\Reports\repInternet.rpt")
+            rep.SetDataSource(ds)
+            repViewer.ReportSource = rep
+        Finally
+            CloseDBConn()
+        End Try
     End Sub
 
     Private Sub LoadReportInternetByDate()
+        If rep IsNot Nothing Then rep.Close()
         rep = New repInternet
         OpenDBConn()
-        Dim da As OleDbDataAdapter
-        Dim ds As New DataSet
-        Dim strQuery As String
-        strQuery = "Select * From Internet Where DateValue(ToDate) = ?"
-        da = New OleDbDataAdapter(strQuery, DBConn)
-        da.SelectCommand.Parameters.AddWithValue("@date", dtpDate.Text)
-        da.Fill(ds, "Internet")
-        rep.Load(Application.StartupPath & "\Reports\repInternet.rpt")
-        rep.SetDataSource(ds)
-        repViewer.ReportSource = rep
-
-        CloseDBConn()
+        Try
+            Dim da As OleDbDataAdapter
+            Dim ds As New DataSet
+            Dim strQuery As String
+            strQuery = "Select * From Internet Where DateValue(ToDate) = ?"
+            da = New OleDbDataAdapter(strQuery, DBConn)
+            da.SelectCommand.Parameters.AddWithValue("@date", dtpDate.Text)
+            da.Fill(ds, "Internet")
+            rep.Load(Application.StartupPath & "\Reports\repInternet.rpt")
+            rep.SetDataSource(ds)
+            repViewer.ReportSource = rep
+        Finally
+            CloseDBConn()
+        End Try
     End Sub
 
     Private Sub LoadReportPrinting()
+        If rep IsNot Nothing Then rep.Close()
         rep = New repPrinting
         OpenDBConn()
-        Dim da As OleDbDataAdapter
-        Dim ds As New DataSet
-        Dim strQuery As String
-        strQuery = "Select * From Printing"
-        da = New OleDbDataAdapter(strQuery, DBConn)
-        da.Fill(ds, "Printing")
-        rep.Load(Application.StartupPath & "\Reports\repPrinting.rpt")
-        rep.SetDataSource(ds)
-        repViewer.ReportSource = rep
-
-        CloseDBConn()
+        Try
+            Dim da As OleDbDataAdapter
+            Dim ds As New DataSet
+            Dim strQuery As String
+            strQuery = "Select * From Printing"
+            da = New OleDbDataAdapter(strQuery, DBConn)
+            da.Fill(ds, "Printing")
+            rep.Load(Application.StartupPath & "\Reports\repPrinting.rpt")
+            rep.SetDataSource(ds)
+            repViewer.ReportSource = rep
+        Finally
+            CloseDBConn()
+        End Try
     End Sub
 
     Private Sub LoadReportPrintingByDate()
+        If rep IsNot Nothing Then rep.Close()
         rep = New repPrinting
         OpenDBConn()
-        Dim da As OleDbDataAdapter
-        Dim ds As New DataSet
-        Dim strQuery As String
-        strQuery = "Select * From Printing Where DateValue(ToDate) = ?"
-        da = New OleDbDataAdapter(strQuery, DBConn)
-        da.SelectCommand.Parameters.AddWithValue("@date", dtpDate.Text)
-        da.Fill(ds, "Printing")
-        rep.Load(Application.StartupPath & "\Reports\repPrinting.rpt")
-        rep.SetDataSource(ds)
-        repViewer.ReportSource = rep
-
-        CloseDBConn()
+        Try
+            Dim da As OleDbDataAdapter
+            Dim ds As New DataSet
+            Dim strQuery As String
+            strQuery = "Select * From Printing Where DateValue(ToDate) = ?"
+            da = New OleDbDataAdapter(strQuery, DBConn)
+            da.SelectCommand.Parameters.AddWithValue("@date", dtpDate.Text)
+            da.Fill(ds, "Printing")
+            rep.Load(Application.StartupPath & "\Reports\repPrinting.rpt")
+            rep.SetDataSource(ds)
+            repViewer.ReportSource = rep
+        Finally
+            CloseDBConn()
+        End Try
     End Sub
 
     Private Sub LoadReportPhotostat()
+        If rep IsNot Nothing Then rep.Close()
         rep = New repPhotostat
         OpenDBConn()
-        Dim da As OleDbDataAdapter
-        Dim ds As New DataSet
-        Dim strQuery As String
-        strQuery = "Select * From Photostat"
-        da = New OleDbDataAdapter(strQuery, DBConn)
-        da.Fill(ds, "Photostat")
-        rep.Load(Application.StartupPath & "\Reports\repPhotostat.rpt")
-        rep.SetDataSource(ds)
-        repViewer.ReportSource = rep
-
-        CloseDBConn()
+        Try
+            Dim da As OleDbDataAdapter
+            Dim ds As New DataSet
+            Dim strQuery As String
+            strQuery = "Select * From Photostat"
+            da = New OleDbDataAdapter(strQuery, DBConn)
+            da.Fill(ds, "Photostat")
+            rep.Load(Application.StartupPath & "\Reports\repPhotostat.rpt")
+            rep.SetDataSource(ds)
+            repViewer.ReportSource = rep
+        Finally
+            CloseDBConn()
+        End Try
     End Sub
 
     Private Sub LoadReportPhotostatByDate()
+        If rep IsNot Nothing Then rep.Close()
         rep = New repPhotostat
         OpenDBConn()
-        Dim da As OleDbDataAdapter
-        Dim ds As New DataSet
-        Dim strQuery As String
-        strQuery = "Select * From Photostat Where DateValue(ToDate) = ?"
-        da = New OleDbDataAdapter(strQuery, DBConn)
-        da.SelectCommand.Parameters.AddWithValue("@date", dtpDate.Text)
-        da.Fill(ds, "Photostat")
-        rep.Load(Application.StartupPath & "\Reports\repPhotostat.rpt")
-        rep.SetDataSource(ds)
-        repViewer.ReportSource = rep
-
-        CloseDBConn()
+        Try
+            Dim da As OleDbDataAdapter
+            Dim ds As New DataSet
+            Dim strQuery As String
+            strQuery = "Select * From Photostat Where DateValue(ToDate) = ?"
+            da = New OleDbDataAdapter(strQuery, DBConn)
+            da.SelectCommand.Parameters.AddWithValue("@date", dtpDate.Text)
+            da.Fill(ds, "Photostat")
+            rep.Load(Application.StartupPath & "\Reports\repPhotostat.rpt")
+            rep.SetDataSource(ds)
+            repViewer.ReportSource = rep
+        Finally
+            CloseDBConn()
+        End Try
     End Sub
 
     Private Sub LoadReportFNB()
+        If rep IsNot Nothing Then rep.Close()
         rep = New repFNB
         OpenDBConn()
-        Dim da As OleDbDataAdapter
-        Dim ds As New DataSet
-        Dim strQuery As String
-        strQuery = "Select * From FNB"
-        da = New OleDbDataAdapter(strQuery, DBConn)
-        da.Fill(ds, "FNB")
-        rep.Load(Application.StartupPath & "\Reports\repFNB.rpt")
-        rep.SetDataSource(ds)
-        repViewer.ReportSource = rep
-
-        CloseDBConn()
+        Try
+            Dim da As OleDbDataAdapter
+            Dim ds As New DataSet
+            Dim strQuery As String
+            strQuery = "Select * From FNB"
+            da = New OleDbDataAdapter(strQuery, DBConn)
+            da.Fill(ds, "FNB")
+            rep.Load(Application.StartupPath & "\Reports\repFNB.rpt")
+            rep.SetDataSource(ds)
+            repViewer.ReportSource = rep
+        Finally
+            CloseDBConn()
+        End Try
     End Sub
 
     Private Sub LoadReportFNBByDate()
+        If rep IsNot Nothing Then rep.Close()
         rep = New repFNB
         OpenDBConn()
-        Dim da As OleDbDataAdapter
-        Dim ds As New DataSet
-        Dim strQuery As String
-        strQuery = "Select * From FNB Where DateValue(ToDate) = ?"
-        da = New OleDbDataAdapter(strQuery, DBConn)
-        da.SelectCommand.Parameters.AddWithValue("@date", dtpDate.Text)
-        da.Fill(ds, "FNB")
-        rep.Load(Application.StartupPath & "\Reports\repFNB.rpt")
-        rep.SetDataSource(ds)
-        repViewer.ReportSource = rep
-
-        CloseDBConn()
+        Try
+            Dim da As OleDbDataAdapter
+            Dim ds As New DataSet
+            Dim strQuery As String
+            strQuery = "Select * From FNB Where DateValue(ToDate) = ?"
+            da = New OleDbDataAdapter(strQuery, DBConn)
+            da.SelectCommand.Parameters.AddWithValue("@date", dtpDate.Text)
+            da.Fill(ds, "FNB")
+            rep.Load(Application.StartupPath & "\Reports\repFNB.rpt")
+            rep.SetDataSource(ds)
+            repViewer.ReportSource = rep
+        Finally
+            CloseDBConn()
+        End Try
     End Sub
 
     Private Sub LoadReportOther()
+        If rep IsNot Nothing Then rep.Close()
         rep = New repOther
         OpenDBConn()
-        Dim da As OleDbDataAdapter
-        Dim ds As New DataSet
-        Dim strQuery As String
-        strQuery = "Select * From Others"
-        da = New OleDbDataAdapter(strQuery, DBConn)
-        da.Fill(ds, "Others")
-        rep.Load(Application.StartupPath & "\Reports\repOther.rpt")
-        rep.SetDataSource(ds)
-        repViewer.ReportSource = rep
-
-        CloseDBConn()
+        Try
+            Dim da As OleDbDataAdapter
+            Dim ds As New DataSet
+            Dim strQuery As String
+            strQuery = "Select * From Others"
+            da = New OleDbDataAdapter(strQuery, DBConn)
+            da.Fill(ds, "Others")
+            rep.Load(Application.StartupPath & "\Reports\repOther.rpt")
+            rep.SetDataSource(ds)
+            repViewer.ReportSource = rep
+        Finally
+            CloseDBConn()
+        End Try
     End Sub
 
     Private Sub LoadReportOtherByDate()
+        If rep IsNot Nothing Then rep.Close()
         rep = New repOther
         OpenDBConn()
-        Dim da As OleDbDataAdapter
-        Dim ds As New DataSet
-        Dim strQuery As String
-        strQuery = "Select * From Others Where DateValue(ToDate) = ?"
-        da = New OleDbDataAdapter(strQuery, DBConn)
-        da.SelectCommand.Parameters.AddWithValue("@date", dtpDate.Text)
-        da.Fill(ds, "Others")
-        rep.Load(Application.StartupPath & "\Reports\repOther.rpt")
-        rep.SetDataSource(ds)
-        repViewer.ReportSource = rep
-
-        CloseDBConn()
+        Try
+            Dim da As OleDbDataAdapter
+            Dim ds As New DataSet
+            Dim strQuery As String
+            strQuery = "Select * From Others Where DateValue(ToDate) = ?"
+            da = New OleDbDataAdapter(strQuery, DBConn)
+            da.SelectCommand.Parameters.AddWithValue("@date", dtpDate.Text)
+            da.Fill(ds, "Others")
+            rep.Load(Application.StartupPath & "\Reports\repOther.rpt")
+            rep.SetDataSource(ds)
+            repViewer.ReportSource = rep
+        Finally
+            CloseDBConn()
+        End Try
     End Sub
 
     Private Sub LoadReportCollection()
+        If rep IsNot Nothing Then rep.Close()
         rep = New repCollection
         OpenDBConn()
-        Dim da As OleDbDataAdapter
-        Dim ds As New DataSet
-        Dim strQuery As String
-        strQuery = "Select * From Collection"
-        da = New OleDbDataAdapter(strQuery, DBConn)
-        da.Fill(ds, "Collection")
-        rep.Load(Application.StartupPath & "\Reports\repCollection.rpt")
-        rep.SetDataSource(ds)
-        repViewer.ReportSource = rep
-
-        CloseDBConn()
+        Try
+            Dim da As OleDbDataAdapter
+            Dim ds As New DataSet
+            Dim strQuery As String
+            strQuery = "Select * From Collection"
+            da = New OleDbDataAdapter(strQuery, DBConn)
+            da.Fill(ds, "Collection")
+            rep.Load(Application.StartupPath & "\Reports\repCollection.rpt")
+            rep.SetDataSource(ds)
+            repViewer.ReportSource = rep
+        Finally
+            CloseDBConn()
+        End Try
     End Sub
 
     Private Sub LoadReportCollectionByDate()
+        If rep IsNot Nothing Then rep.Close()
         rep = New repCollection
         OpenDBConn()
-        Dim da As OleDbDataAdapter
-        Dim ds As New DataSet
-        Dim strQuery As String
-        ' Collection records are dated by ColDate and bills by PayDate; the other tables use ToDate.
-        strQuery = "Select * From Collection Where DateValue(ColDate) = ?"
-        da = New OleDbDataAdapter(strQuery, DBConn)
-        da.SelectCommand.Parameters.AddWithValue("@date", dtpDate.Text)
-        da.Fill(ds, "Collection")
-        rep.Load(Application.StartupPath & "\Reports\repCollection.rpt")
-        rep.SetDataSource(ds)
-        repViewer.ReportSource = rep
-
-        CloseDBConn()
+        Try
+            Dim da As OleDbDataAdapter
+            Dim ds As New DataSet
+            Dim strQuery As String
+            ' Collection records are dated by ColDate and bills by PayDate; the other tables use ToDate.
+            strQuery = "Select * From Collection Where DateValue(ColDate) = ?"
+            da = New OleDbDataAdapter(strQuery, DBConn)
+            da.SelectCommand.Parameters.AddWithValue("@date", dtpDate.Text)
+            da.Fill(ds, "Collection")
+            rep.Load(Application.StartupPath & "\Reports\repCollection.rpt")
+            rep.SetDataSource(ds)
+            repViewer.ReportSource = rep
+        Finally
+            CloseDBConn()
+        End Try
     End Sub
 
     ''' <summary>
     ''' Reads TBUser into a DataSet table named "dsUser". This loader has no by-date counterpart.
     ''' </summary>
     Private Sub LoadReportUser()
+        If rep IsNot Nothing Then rep.Close()
         rep = New repUser
         OpenDBConn()
-        Dim da As OleDbDataAdapter
-        Dim ds As New DataSet
-        Dim strQuery As String
-        strQuery = "Select * From TBUser"
-        da = New OleDbDataAdapter(strQuery, DBConn)
-        da.Fill(ds, "dsUser")
-        rep.Load(Application.StartupPath & "\Reports\repUser.rpt")
-        rep.SetDataSource(ds)
-        repViewer.ReportSource = rep
-
-        CloseDBConn()
+        Try
+            Dim da As OleDbDataAdapter
+            Dim ds As New DataSet
+            Dim strQuery As String
+            strQuery = "Select * From TBUser"
+            da = New OleDbDataAdapter(strQuery, DBConn)
+            da.Fill(ds, "dsUser")
+            rep.Load(Application.StartupPath & "\Reports\repUser.rpt")
+            rep.SetDataSource(ds)
+            repViewer.ReportSource = rep
+        Finally
+            CloseDBConn()
+        End Try
     End Sub
 
     ''' <summary>
