@@ -15,13 +15,13 @@ Public Class frmRunProg
         Try
 
             If btnOK.Text = "Check" Then
-                btnOK.Text = "Close"
                 Call CopyFile()
+                btnOK.Text = "Close"
             ElseIf btnOK.Text = "Close" Then
                 Me.Dispose()
             End If
         Catch ex As Exception
-            MsgBox(Err.Number)
+            MsgBox("Error: " & Err.Number & " " & Err.Description)
         End Try
 
 
@@ -47,7 +47,7 @@ Public Class frmRunProg
     ''' </summary>
     Public Sub LoadProgram()
         Dim filename As String = "P:\proc.txt"
-        Dim FileReader As StreamReader
+        Dim FileReader As StreamReader = Nothing
         Try
             If System.IO.File.Exists(filename) = True Then
 
@@ -65,6 +65,8 @@ Public Class frmRunProg
 
         Catch ex As Exception
             MsgBox(Err.Description)
+        Finally
+            If FileReader IsNot Nothing Then FileReader.Close()
         End Try
     End Sub
 
