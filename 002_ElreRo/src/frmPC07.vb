@@ -66,7 +66,6 @@ Public Class frmPC07
         txtDuration.Text = "0.00"
         txtCharge.Text = "0.00"
         txtPaid.Text = "0.00"
-        txtPCNote.Text = ""
         InsertInfo()
         booP7Active = True
         booP7Vacant = False
@@ -148,7 +147,11 @@ Public Class frmPC07
         DBCommand.Parameters.AddWithValue("?", MDIMain.User.Text)
         OpenDBConn()
         DBCommand.Connection = DBConn
-        DBCommand.ExecuteNonQuery()
+        Try
+            DBCommand.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Error No:" & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+        End Try
         DBCommand.Dispose()
         CloseDBConn()
     End Sub
@@ -215,7 +218,7 @@ Public Class frmPC07
         txtDuration.Text = FormatNumber(mySec7 / 60)
         ' Val reads the displayed, two-decimal duration, so the charge follows the rounded
         ' minutes.
-        txtCharge.Text = FormatCurrency(Val(txtDuration.Text) * xRate / 60)
+        txtCharge.Text = FormatCurrency(CDbl(txtDuration.Text) * xRate / 60)
         ' While the box is checked, CheckAlarm queries the database on every tick.
         If chkAlarm.Checked = True Then
             Call CheckAlarm()
@@ -272,7 +275,7 @@ Public Class frmPC07
         Dim strIP As String = lblIPNo.Text
         Dim intPort As Integer = 63000
         Dim nwStream As NetworkStream
-        Dim cnClient As TcpClient
+        Dim cnClient As TcpClient = Nothing
         Dim recReader As StreamReader
         Dim sendWriter As StreamWriter
         Try
@@ -284,7 +287,7 @@ Public Class frmPC07
             sendWriter.Flush()
             recReader = New StreamReader(nwStream)
             ' ReadLine blocks until the client sends a line or closes. Only "###OK###" shows a
-            ' confirmation, and any exception is swallowed.
+            ' confirmation, and any exception is shown.
             fromClient = recReader.ReadLine
             If fromClient = "###OK###" Then
                 MsgBox("Operation has been executed on client PC!", MsgBoxStyle.Information, "Executed")
@@ -295,6 +298,9 @@ Public Class frmPC07
             sendWriter.Close()
             nwStream.Close()
         Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            If cnClient IsNot Nothing Then cnClient.Close()
         End Try
 
     End Sub
@@ -306,18 +312,20 @@ Public Class frmPC07
         DBAdapter.SelectCommand = New OleDbCommand("Select * from Internet Where IntID = ? AND AlarmSet = True", DBConn)
         DBAdapter.SelectCommand.Parameters.AddWithValue("?", lblID.Text)
         DBAdapter.Fill(DBSet)
+        DBConn.Close()
         Dim i As Integer
         If DBSet.Tables(0).Rows.Count > 0 Then
             ' Column 14 of the row is read by position, so reordering the Internet table's columns
-            ' changes what is compared. The match needs the exact second, and i stays 0, so the
-            ' first row is used.
-            If DBSet.Tables(0).Rows(i).Item(14) = TimeOfDay Then
+            ' changes what is compared. A late tick still matches, and i stays 0, so the first row
+            ' is used.
+            If AlarmReached(DBSet.Tables(0).Rows(i).Item(14), lblStart.Text) Then
                 Try
                     StopUsage()
                     tmEnd.Enabled = False
                     ' blockScreen waits on a TCP connect and a reply, so it runs on its own thread
                     ' to keep this form and its timers responsive.
                     trSendMessage = New Thread(AddressOf blockScreen)
+                    trSendMessage.IsBackground = True
                     trSendMessage.Start()
                 Catch
                     MsgBox(Err.Number)
@@ -333,8 +341,8 @@ Public Class frmPC07
     End Sub
 
     Private Sub createID()
-        ' The ID is the hex form of the hash of the current date-time string.
-        lblID.Text = System.DateTime.Now.ToString.GetHashCode.ToString("x")
+        ' The ID is the hex form of the hash of the current date-time string and this PC's name.
+        lblID.Text = (System.DateTime.Now.ToString & Me.Text).GetHashCode.ToString("x")
     End Sub
 
     Private Sub txtPaid_MaskInputRejected(ByVal sender As Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles txtPaid.MaskInputRejected

@@ -69,8 +69,6 @@ Public Class frmPC13
         txtDuration.Text = "0.00"
         txtCharge.Text = "0.00"
         txtPaid.Text = "0.00"
-        ' The note is cleared here, so the inserted row always starts with an empty PCNote.
-        txtPCNote.Text = ""
         InsertInfo()
         booP13Active = True
         booP13Vacant = False
@@ -147,7 +145,11 @@ Public Class frmPC13
         DBCommand.Parameters.AddWithValue("?", MDIMain.User.Text)
         OpenDBConn()
         DBCommand.Connection = DBConn
-        DBCommand.ExecuteNonQuery()
+        Try
+            DBCommand.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox("Error No:" & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+        End Try
         DBCommand.Dispose()
         CloseDBConn()
     End Sub
@@ -232,7 +234,7 @@ Public Class frmPC13
         ' Duration is in minutes, so xRate is a rate per hour: charge = minutes × xRate / 60. For
         ' example, 1800 ticks give 30.00 minutes, and at an xRate of 4 that gives a charge of
         ' 2.00.
-        txtCharge.Text = FormatCurrency(Val(txtDuration.Text) * xRate / 60)
+        txtCharge.Text = FormatCurrency(CDbl(txtDuration.Text) * xRate / 60)
 
         If chkAlarm.Checked = True Then
             CheckAlarm()
@@ -311,10 +313,11 @@ Public Class frmPC13
         Dim Client As String = lblIPNo.Text
         ' This port must match the port the client PC listens on.
         Dim myPort As Integer = 63000
+        Dim myClient As TcpClient = Nothing
 
         Try
             ' Initialize TCP Client
-            Dim myClient As New TcpClient(Client, myPort)
+            myClient = New TcpClient(Client, myPort)
 
             ' Initialize Stream that we will be communicating with
             Dim myStream As NetworkStream = myClient.GetStream()
@@ -322,7 +325,7 @@ Public Class frmPC13
             ' Initialize Writer and Reader that allow us to send and receive strings
             Dim writer As New StreamWriter(myStream)
             ' The client is sent one line and is expected to answer with the line "###OK###". Any
-            ' other reply shows nothing, and any exception is swallowed.
+            ' other reply shows nothing, and any exception is shown.
             writer.WriteLine("###WARNING2###")
             writer.Flush()
 
@@ -342,7 +345,9 @@ Public Class frmPC13
             myStream.Close()
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+        Finally
+            If myClient IsNot Nothing Then myClient.Close()
         End Try
 
     End Sub
@@ -357,13 +362,14 @@ Public Class frmPC13
         DBAdapter.SelectCommand = New OleDbCommand("Select * from Internet Where IntID = ? AND AlarmSet = True", DBConn)
         DBAdapter.SelectCommand.Parameters.AddWithValue("?", lblID.Text)
         DBAdapter.Fill(DBSet)
+        DBConn.Close()
 
         If DBSet.Tables(0).Rows.Count > 0 Then
             With DBSet.Tables(0)
                 ' Column 14 of "Select *" is read by position, so the column order of the Internet
                 ' table matters. The stored alarm time is compared with the current time of day
-                ' once per tick, so only an exact match on the second stops the session.
-                If (.Rows(CInt(0))(14)) = TimeOfDay Then
+                ' once per tick, so the first tick at or after it stops the session.
+                If AlarmReached(.Rows(CInt(0))(14), lblStart.Text) Then
                     Try
                         ' StopUsage stops tmEnd, so the alarm cannot fire twice for one session.
                         StopUsage()
@@ -372,6 +378,7 @@ Public Class frmPC13
                         ' blockScreen runs on its own thread so the TCP connect and the wait for a
                         ' reply do not freeze the form.
                         Dim trBlockScreen As New System.Threading.Thread(AddressOf blockScreen)
+                        trBlockScreen.IsBackground = True
                         trSendMessage = trBlockScreen
                         trBlockScreen.Start()
                     Catch ex As Exception
@@ -391,9 +398,9 @@ Public Class frmPC13
 #Region " Create ID "
 
     Private Sub createID()
-        ' The ID is the hex form of the hash of the current time text. Two starts within the same
-        ' second give the same ID.
-        lblID.Text = DateTime.Now.ToString.GetHashCode.ToString("x")
+        ' The ID is the hex form of the hash of the current time text and this PC's name. Starts
+        ' on two PCs within the same second get two IDs.
+        lblID.Text = (DateTime.Now.ToString & Me.Text).GetHashCode.ToString("x")
     End Sub
 
 #End Region
