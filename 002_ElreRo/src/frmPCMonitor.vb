@@ -19,9 +19,10 @@ Public Class frmPCMonitor
         ' SendMessageUnblock and StartClientPC use the same port; change all three together.
         Dim iPort As Integer = 63000
      
+        Dim client As System.Net.Sockets.TcpClient = Nothing
         Try
             ' Mesti puny object TcpClient
-            Dim client As New System.Net.Sockets.TcpClient(sClientIP, iPort)
+            client = New System.Net.Sockets.TcpClient(sClientIP, iPort)
             Dim netStream As NetworkStream = client.GetStream()
             Dim sw As StreamWriter = New StreamWriter(netStream)
             ' Hantar mesej
@@ -96,6 +97,8 @@ Public Class frmPCMonitor
             ' reading.
             MsgBox(ex.Message)
 
+        Finally
+            If client IsNot Nothing Then client.Close()
         End Try
 
     End Sub
@@ -152,6 +155,7 @@ Public Class frmPCMonitor
             Me.Cursor = Cursors.WaitCursor
             ' The connect and the wait for the reply run on this thread, not the UI thread.
             trSendMessage = New Thread(AddressOf SendMessage)
+            trSendMessage.IsBackground = True
             trSendMessage.Start()
 
             Me.Cursor = Cursors.Default

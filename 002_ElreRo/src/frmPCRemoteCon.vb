@@ -68,6 +68,8 @@ Public Class frmPCRemoteCon
             networkStream.Close()
         Catch Exp As Exception
             MsgBox(Exp.Message)
+        Finally
+            If tcpClient IsNot Nothing Then tcpClient.Close()
         End Try
     End Sub
     Public Sub SendMessageUnblock()
@@ -98,6 +100,7 @@ Public Class frmPCRemoteCon
         End If
         Try
             trSendMessage = New Thread(AddressOf SendMessage)
+            trSendMessage.IsBackground = True
             trSendMessage.Start()
             Exit Sub
         Catch MyException As Exception
