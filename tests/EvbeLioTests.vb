@@ -27,6 +27,18 @@ Public Class EvbeLioTests
         Assert.Contains(Path.DirectorySeparatorChar & folder, SetupLog(folder))
     End Sub
 
+    <Theory>
+    <InlineData("Admin")>
+    <InlineData("Client")>
+    Public Sub AMissingSetupIsReported(ByVal folder As String)
+        Using frm As New frmMain, answers As New Dialogs
+            frm.AppPath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Images")
+            frm.Show()
+            If folder = "Admin" Then frm.btnAdmin.PerformClick() Else frm.btnClient.PerformClick()
+            Assert.Equal(1, answers.Messages.Count)
+        End Using
+    End Sub
+
     ''' <summary>
     ''' Clicks Help Me or the vendor's link and returns what the desktop's opener was handed.
     ''' </summary>

@@ -140,6 +140,23 @@ Public Class RemoteTests
     End Sub
 
     <Fact>
+    Public Sub EditWithNoRowSelectedLeavesTheListOpen()
+        Using answers As New Dialogs
+            answers.On("frmIPAdd", Sub(f)
+                                       Dim frm = DirectCast(f, ElreRo.frmIPAdd)
+                                       frm.lv.Items(2).Selected = True
+                                       frm.lv.Items(2).Selected = False
+                                       frm.btnEdit.PerformClick()
+                                       Assert.True(frm.lv.Enabled)
+                                       Assert.False(frm.btnSave.Enabled)
+                                       frm.btnClose.PerformClick()
+                                   End Sub)
+            App.Main().mnuIPAdd.PerformClick()
+            Assert.Equal({"Select"}, answers.Messages)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub BatchControlSendsTheCommandToEachChosenPC()
         Using answers As New Dialogs
             answers.On("frmPCRemoteBatch", Sub(f)

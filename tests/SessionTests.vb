@@ -35,6 +35,7 @@ Public Class SessionTests
         Dim button = DirectCast(Part(frm, "btn" & nn), Button)
         Using answers As New Dialogs
             answers.On("frmPC" & nn, Sub(f)
+                                         DirectCast(Part(f, "txtPCNote"), TextBox).Text = "Ali's note"
                                          DirectCast(Part(f, "btnStart"), Button).PerformClick()
                                          DirectCast(Part(f, "btnSave"), Button).PerformClick()
                                      End Sub)
@@ -44,6 +45,7 @@ Public Class SessionTests
         Dim row = Db.Query("Select * From Internet Where PCNo = 'PC-" & nn & "'")
         Assert.Equal(1, row.Rows.Count)
         Assert.Equal("Active", row.Rows(0)("Status"))
+        Assert.Equal("Ali's note", row.Rows(0)("PCNote"))
         Assert.Equal("admin", row.Rows(0)("UserID"))
         Assert.Equal(Color.Red, DirectCast(Part(frm, "pic" & nn), Control).BackColor)
         Dim charge = DirectCast(Part(frm, "lblP" & pc), Label)
@@ -101,6 +103,56 @@ Public Class SessionTests
         End Using
         Assert.Equal("Vacant", Db.Scalar("Select Status From Internet Where PCNo = 'PC-" & nn & "'"))
         Assert.Equal(Color.LawnGreen, DirectCast(Part(frm, "pic" & nn), Control).BackColor)
+    End Sub
+
+    <Fact>
+    Public Sub TheAlarmEndsTheSessionOnATickAfterItsSecond()
+        Db.Query("Update IPAdd Set IPAdd = '127.0.0.1' Where PCNo = 'PC-03'")
+        Dim frm = Console("20Pack")
+        Using agent As New Agent, answers As New Dialogs
+            answers.On("frmPC03", Sub(f)
+                                      DirectCast(Part(f, "btnStart"), Button).PerformClick()
+                                      DirectCast(Part(f, "dtpAlarm"), DateTimePicker).Value = Now.AddSeconds(1)
+                                      DirectCast(Part(f, "chkAlarm"), CheckBox).Checked = True
+                                      DirectCast(Part(f, "btnSave"), Button).PerformClick()
+                                  End Sub)
+            DirectCast(Part(frm, "btn03"), Button).PerformClick()
+            ' The window is busy past the alarm's second, so no tick falls within it.
+            Threading.Thread.Sleep(2500)
+            Assert.True(Dialogs.WaitFor(Function() agent.Got.IsCompleted), "the PC got no warning")
+            Assert.True(Dialogs.WaitFor(Function() answers.Messages.Count > 0))
+        End Using
+        Assert.Equal("Vacant", Db.Scalar("Select Status From Internet Where PCNo = 'PC-03'"))
+    End Sub
+
+    <Fact>
+    Public Sub SessionsStartedInOneSecondOnTwoPCsKeepTheirOwnRows()
+        Dim frm = Console("20Pack")
+        Using answers As New Dialogs
+            For Each nn In {"01", "02"}
+                answers.On("frmPC" & nn, Sub(f)
+                                             DirectCast(Part(f, "btnStart"), Button).PerformClick()
+                                             DirectCast(Part(f, "btnSave"), Button).PerformClick()
+                                         End Sub)
+            Next
+            ' Both starts fall within one second.
+            Do While Now.Millisecond > 100
+                Threading.Thread.Sleep(5)
+            Loop
+            DirectCast(Part(frm, "btn01"), Button).PerformClick()
+            DirectCast(Part(frm, "btn02"), Button).PerformClick()
+        End Using
+        Using answers As New Dialogs
+            For Each nn In {"01", "02"}
+                answers.On("frmPC" & nn, Sub(f)
+                                             DirectCast(Part(f, "btnEnd"), Button).PerformClick()
+                                             DirectCast(Part(f, "btnSave"), Button).PerformClick()
+                                         End Sub)
+                DirectCast(Part(frm, "btn" & nn), Button).PerformClick()
+                ' Ending PC-01 leaves PC-02's row as it was.
+                If nn = "01" Then Assert.Equal("Active", Db.Scalar("Select Status From Internet Where PCNo = 'PC-02'"))
+            Next
+        End Using
     End Sub
 
     <Fact>
