@@ -74,8 +74,7 @@ Public Class frmPC14
     Private Sub btnEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnd.Click
         Dim YN As Integer
         YN = MsgBox("Sure to end session?", MsgBoxStyle.YesNo)
-        ' 6 is the Yes result.
-        If YN = 6 Then
+        If YN = vbYes Then
             Call StopUsage()
         Else
             Exit Sub

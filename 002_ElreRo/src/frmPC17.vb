@@ -75,8 +75,7 @@ Public Class frmPC17
     Private Sub btnEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnd.Click
         Dim xClick As Integer
         xClick = MsgBox("Sure to end session?", MsgBoxStyle.YesNo)
-        ' 6 is MsgBoxResult.Yes.
-        If xClick = 6 Then
+        If xClick = vbYes Then
             Call StopUsage()
         Else
             Exit Sub

@@ -108,8 +108,7 @@ Public Class frmRepOther
         DBAdapter.Fill(DBSet)
         If DBSet.Tables(0).Rows.Count > 0 Then
             i = MsgBox("Sure to delete this transaction?", MsgBoxStyle.YesNo)
-            ' 6 is the Yes result of a YesNo MsgBox.
-            If i = 6 Then
+            If i = vbYes Then
                 DeleteInfo()
             Else
                 ' Answering No reloads the full list.

@@ -132,7 +132,7 @@ Public Class frmRepPhotostat
     End Sub
 
     Private Sub lv_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lv.DoubleClick
-        Dim loel As Integer
+        Dim intReturn As Integer
         DBSet = New DataSet
         DBAdapter = New OleDbDataAdapter
         DBSet.Clear()
@@ -145,9 +145,8 @@ Public Class frmRepPhotostat
             .Fill(DBSet)
         End With
         If DBSet.Tables(0).Rows.Count > 0 Then
-            loel = MsgBox("Sure to delete this transaction?", MsgBoxStyle.YesNo)
-            ' 6 is the Yes result of a Yes/No message box.
-            If loel = 6 Then
+            intReturn = MsgBox("Sure to delete this transaction?", MsgBoxStyle.YesNo)
+            If intReturn = vbYes Then
                 DeleteInfo()
             Else
                 ' On No the full list is reloaded, replacing any date-filtered view.
