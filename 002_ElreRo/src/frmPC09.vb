@@ -221,21 +221,17 @@ Public Class frmPC09
 
     Public Sub BindIPNo()
 
-        'STEP 1.
         DBSet = New DataSet()
         DBAdapter = New OleDbDataAdapter()
 
-        'STEP 2.
         OpenDBConn()
 
         ' The PC is looked up by the window title. If no row is found, lblIPNo keeps "IP No".
         DBAdapter.SelectCommand = New OleDbCommand("Select IPAdd from IPAdd where PCNo = ?", DBConn)
         DBAdapter.SelectCommand.Parameters.AddWithValue("?", Me.Text)
 
-        'STEP 3.
         DBAdapter.Fill(DBSet)
 
-        'STEP 4.
         If DBSet.Tables(0).Rows.Count > 0 Then
             DBRow = DBSet.Tables(0).Rows(0)
             lblIPNo.Text = DBRow("IPAdd") & ""
@@ -371,17 +367,14 @@ Public Class frmPC09
         DBSet = New DataSet()
         DBAdapter = New OleDbDataAdapter()
 
-        'STEP 2.
         OpenDBConn()
 
         DBAdapter.SelectCommand = New OleDbCommand("Select * from Internet Where IntID = ? AND AlarmSet = True", DBConn)
         DBAdapter.SelectCommand.Parameters.AddWithValue("?", lblID.Text)
 
-        'STEP 3.
         DBAdapter.Fill(DBSet)
         DBConn.Close()
 
-        'STEP 4.
         Dim i As Integer
         If DBSet.Tables(0).Rows.Count > 0 Then
             ' Column 14 is read by position, so reordering the Internet table changes what is
