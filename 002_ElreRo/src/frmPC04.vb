@@ -363,10 +363,7 @@ Public Class frmPC04
     ''' negative hash prints as 8 hex digits, for example -1 becomes "ffffffff".
     ''' </summary>
     Private Sub createID()
-        Dim str As String = DateTime.Now.ToString & Me.Text
-        Dim myNum As Integer = 0
-        myNum = str.GetHashCode
-        Me.lblID.Text = myNum.ToString("x")
+        Me.lblID.Text = (DateTime.Now.ToString & Me.Text).GetHashCode.ToString("x")
     End Sub
     Private Sub txtPaid_MaskInputRejected(ByVal sender As Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles txtPaid.MaskInputRejected
 

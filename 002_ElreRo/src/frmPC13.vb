@@ -369,7 +369,7 @@ Public Class frmPC13
                 ' Column 14 of "Select *" is read by position, so the column order of the Internet
                 ' table matters. The stored alarm time is compared with the current time of day
                 ' once per tick, so the first tick at or after it stops the session.
-                If AlarmReached(.Rows(CInt(0))(14), lblStart.Text) Then
+                If AlarmReached(.Rows(0)(14), lblStart.Text) Then
                     Try
                         ' StopUsage stops tmEnd, so the alarm cannot fire twice for one session.
                         StopUsage()
