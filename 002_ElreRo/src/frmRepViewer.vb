@@ -47,7 +47,7 @@ Public Class frmRepViewer
         End If
     End Sub
 
-    Private Sub frmRepTest_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmRepViewer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ChekReport()
     End Sub
 
