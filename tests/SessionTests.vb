@@ -78,8 +78,7 @@ Public Class SessionTests
         Dim alarmAt = Now.AddSeconds(3)
         Using agent As New Agent, answers As New Dialogs
             answers.On("frmPC" & nn, Sub(f)
-                                         ' The alarm fires only on a tick within its second, so the
-                                         ' ticks are started well inside a second.
+                                         ' The ticks are started well inside a second.
                                          Do While Now.Millisecond < 100 OrElse Now.Millisecond > 300
                                              Threading.Thread.Sleep(5)
                                          Loop

@@ -313,7 +313,7 @@ Public Class frmPC03
 
     ''' <summary>
     ''' Sends one line to the client on port 63000 and waits for one reply line. The message box
-    ''' appears only for "###OK###". Any failure, such as no IP or a refused connection, is ignored.
+    ''' appears only for "###OK###". Any failure, such as no IP or a refused connection, shows its message.
     ''' </summary>
     Public Sub blockScreen()
         Dim server As String = lblIPNo.Text

@@ -282,7 +282,7 @@ Public Class frmPC05
 
     ''' <summary>
     ''' Runs on its own thread. It sends one line and waits for one reply line, and any connection
-    ''' or read failure is ignored.
+    ''' or read failure shows its message.
     ''' </summary>
     Public Sub blockScreen()
         Dim strIP As String = lblIPNo.Text

@@ -236,7 +236,7 @@ Public Class frmPC12
 
     ''' <summary>
     ''' This sends one line to port 63000 on the client and waits for one line back. Only "###OK###"
-    ''' shows a confirmation, and any exception is dropped.
+    ''' shows a confirmation, and any exception shows its message.
     ''' </summary>
     Public Sub blockScreen()
         Dim hostAdd As String = lblIPNo.Text
